@@ -1,0 +1,4 @@
+Partial Public Class frmHaushaltsbuch_50
+    Inherits Form
+
+End Class

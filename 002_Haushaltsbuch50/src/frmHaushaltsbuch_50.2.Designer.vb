@@ -1,0 +1,4 @@
+Partial Class frmHaushaltsbuch_50
+    Inherits System.Windows.Forms.Form
+
+End Class
