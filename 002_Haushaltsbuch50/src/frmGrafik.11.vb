@@ -314,8 +314,8 @@ Partial Public Class frmGrafik
 								' y = baseline at 90% height minus 0.8 * Height * amount /
 								' SkalierungsElement. For example, with height 500, amount 1234
 								' and scale 1500, the point is about 329 above the baseline.
-								Graph.FillEllipse(SollBrush, ZeichenPos - PunktGr / 2, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragEin(k) - PunktGr / 2, PunktGr, PunktGr)
+								Graph.FillEllipse(SollBrush, CSng(ZeichenPos - PunktGr / 2), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragEin(k) - PunktGr / 2), PunktGr, PunktGr)
 								If ch > 0 Then
 									' Months are joined only where the same category name appears
 									' in the previous month. The Kategorie and Betrag arrays of a
@@ -328,9 +328,9 @@ Partial Public Class frmGrafik
 												' drawn there. Negative previous amounts get no
 												' line.
 												If Entwicklung(ch - 1).BetragEin(j) >= 0 Then
-													Graph.DrawLine(SollPen, ZeichenPos - hSpaceStartEnde, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragEin(j), ZeichenPos, Rahmen_DiagrKlein.Top + _
-													 Rahmen_DiagrKlein.Height * 0.9 - Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragEin(k))
+													Graph.DrawLine(SollPen, CSng(ZeichenPos - hSpaceStartEnde), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragEin(j)), ZeichenPos, CSng(Rahmen_DiagrKlein.Top + _
+													 Rahmen_DiagrKlein.Height * 0.9 - Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragEin(k)))
 												End If
 											End If
 										Next j
@@ -357,17 +357,17 @@ Partial Public Class frmGrafik
 								Loop
 								SollBrush.Color = EntwFarben(FarbNr)	'schreibe dann die gewünschte Farbe des Punktes in den Brush
 								SollPen.Color = EntwFarben(FarbNr)
-								Graph.FillEllipse(SollBrush, ZeichenPos - PunktGr / 2, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragAusFix(k) - PunktGr / 2, PunktGr, PunktGr)
+								Graph.FillEllipse(SollBrush, CSng(ZeichenPos - PunktGr / 2), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragAusFix(k) - PunktGr / 2), PunktGr, PunktGr)
 								If ch > 0 Then
 									If Not IsNothing(Entwicklung(ch - 1).KategorieAusFix) Then
 										For j = 0 To UBound(Entwicklung(ch - 1).KategorieAusFix)
 											If Entwicklung(ch).KategorieAusFix(k) = Entwicklung(ch - 1).KategorieAusFix(j) Then
 												If Entwicklung(ch - 1).BetragAusFix(j) >= 0 Then
-													Graph.DrawLine(SollPen, ZeichenPos - hSpaceStartEnde, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragAusFix(j), ZeichenPos, _
+													Graph.DrawLine(SollPen, CSng(ZeichenPos - hSpaceStartEnde), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragAusFix(j)), ZeichenPos, CSng( _
 													 Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * _
-													 Entwicklung(ch).BetragAusFix(k))
+													 Entwicklung(ch).BetragAusFix(k)))
 												End If
 											End If
 										Next j
@@ -394,17 +394,17 @@ Partial Public Class frmGrafik
 								Loop
 								SollBrush.Color = EntwFarben(FarbNr)	'schreibe dann die gewünschte Farbe des Punktes in den Brush
 								SollPen.Color = EntwFarben(FarbNr)
-								Graph.FillEllipse(SollBrush, ZeichenPos - PunktGr / 2, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragAusVar(k) - PunktGr / 2, PunktGr, PunktGr)
+								Graph.FillEllipse(SollBrush, CSng(ZeichenPos - PunktGr / 2), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+								 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch).BetragAusVar(k) - PunktGr / 2), PunktGr, PunktGr)
 								If ch > 0 Then
 									If Not IsNothing(Entwicklung(ch - 1).KategorieAusVar) Then
 										For j = 0 To UBound(Entwicklung(ch - 1).KategorieAusVar)
 											If Entwicklung(ch).KategorieAusVar(k) = Entwicklung(ch - 1).KategorieAusVar(j) Then
 												If Entwicklung(ch - 1).BetragAusVar(j) >= 0 Then
-													Graph.DrawLine(SollPen, ZeichenPos - hSpaceStartEnde, Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
-													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragAusVar(j), ZeichenPos, _
+													Graph.DrawLine(SollPen, CSng(ZeichenPos - hSpaceStartEnde), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - _
+													 Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * Entwicklung(ch - 1).BetragAusVar(j)), ZeichenPos, CSng( _
 													 Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.9 - Rahmen_DiagrKlein.Height * 0.8 / SkalierungsElement * _
-													 Entwicklung(ch).BetragAusVar(k))
+													 Entwicklung(ch).BetragAusVar(k)))
 												End If
 											End If
 										Next j

@@ -181,7 +181,7 @@ Partial Public Class frmGrafik
         For i = 1 To StepFakt
             Starth = HeightTop - (HeightTop - HeightBottom) / StepFakt * i
             ' The tick is 2 % of the frame width long, so it scales with the printed frame.
-            Graph.DrawLine(Pen_Schwarz, WidthLeft, Starth, WidthLeft + Rahmen_DiagrKlein.Width * 0.02, Starth)
+            Graph.DrawLine(Pen_Schwarz, WidthLeft, Starth, CSng(WidthLeft + Rahmen_DiagrKlein.Width * 0.02), Starth)
             ' Same carried rounding as on screen: each label adds Step_Y to the previous rounded
             ' label, not to the exact value.
             If Taeller_Y + Step_Y - CInt(Taeller_Y + Step_Y) = 0 Then

@@ -84,7 +84,7 @@ Partial Public Class frmGrafik
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
                 ' The rule ends 2% of Breite inside the right edge, mirroring the left indent.
-                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, Rahmen_Zusammenfassung.Right - Breite * 0.02, Screen_y)       'Linie ziehen
+                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, CSng(Rahmen_Zusammenfassung.Right - Breite * 0.02), Screen_y)       'Linie ziehen
 
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
@@ -135,7 +135,7 @@ Partial Public Class frmGrafik
 
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
-                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, Rahmen_Zusammenfassung.Right - Breite * 0.02, Screen_y)       'Linie ziehen
+                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, CSng(Rahmen_Zusammenfassung.Right - Breite * 0.02), Screen_y)       'Linie ziehen
 
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
@@ -184,7 +184,7 @@ Partial Public Class frmGrafik
 
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
-                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, Rahmen_Zusammenfassung.Right - Breite * 0.02, Screen_y)       'Linie ziehen
+                Graph.DrawLine(Pen_Grau, Screen_x, Screen_y, CSng(Rahmen_Zusammenfassung.Right - Breite * 0.02), Screen_y)       'Linie ziehen
 
                 Screen_x = Rahmen_Zusammenfassung.Left + Breite * 0.02
                 Screen_y = Screen_y + ZeilenAbstMittel_Fett
@@ -263,7 +263,7 @@ Partial Public Class frmGrafik
             ' -200, so min is -200 and max is 1000. The zero line then lies 0.1H + 200/1200 × 0.8H
             ' ≈ 0.233H above the bottom, H being the frame height.
             Screen_y = Rahmen_DiagrKlein.Bottom - (0.1 * Rahmen_DiagrKlein.Height + Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height)                 'Nullinie zeichnen
-            Graph.DrawLine(Pen_Schwarz, Screen_x, Screen_y, Rahmen_DiagrKlein.Right - 0.02 * Rahmen_DiagrKlein.Width, Screen_y)
+            Graph.DrawLine(Pen_Schwarz, Screen_x, Screen_y, CSng(Rahmen_DiagrKlein.Right - 0.02 * Rahmen_DiagrKlein.Width), Screen_y)
 
             '*** 1. Säule ***
             Screen_x = Rahmen_DiagrKlein.Left + GrafSaeuAb - GrafSaeuBreit / 2      'Position der Säule berechnen
@@ -272,8 +272,8 @@ Partial Public Class frmGrafik
             ' on the zero line. With the numbers above, the income bar reaches 0.9H above the
             ' bottom and is 1000/1200 × 0.8H ≈ 0.667H tall.
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - (GrafSummeEin + Math.Abs(GrafMinWert)) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_1, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeEin / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeEin / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_1, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeEin / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeEin / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))          'Rahmen zeichnen
             ' Captions of the first three bars sit 2% of the frame height below the zero line,
             ' under the bars that stand on it.
             Screen_y = (0.02 * Rahmen_DiagrKlein.Height) + (Rahmen_DiagrKlein.Bottom - 0.1 * Rahmen_DiagrKlein.Height - Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height)
@@ -282,16 +282,16 @@ Partial Public Class frmGrafik
             '*** 2. Säule ***
             Screen_x = Screen_x + (Rahmen_DiagrKlein.Width - 2 * GrafSaeuAb) / 3      'Position der Säule berechnen
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - (GrafSummeAusFix + Math.Abs(GrafMinWert)) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_2, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusFix / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusFix / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_2, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusFix / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusFix / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))          'Rahmen zeichnen
             Screen_y = (0.02 * Rahmen_DiagrKlein.Height) + (Rahmen_DiagrKlein.Bottom - 0.1 * Rahmen_DiagrKlein.Height - Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height)
             Graph.DrawString(GrafStrings(1), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)   'Text
 
             '*** 3. Säule ***
             Screen_x = Screen_x + (Rahmen_DiagrKlein.Width - 2 * GrafSaeuAb) / 3      'Position der Säule berechnen
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - (GrafSummeAusVar + Math.Abs(GrafMinWert)) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_3, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusVar / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusVar / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_3, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusVar / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusVar / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))          'Rahmen zeichnen
             Screen_y = (0.02 * Rahmen_DiagrKlein.Height) + (Rahmen_DiagrKlein.Bottom - 0.1 * Rahmen_DiagrKlein.Height - Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height)
             Graph.DrawString(GrafStrings(2), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)   'Text
 
@@ -301,8 +301,8 @@ Partial Public Class frmGrafik
             ' balance is the lowest of the four values, its lower edge lands exactly on Bottom −
             ' 0.1H, the same baseline the positive case uses.
             Screen_y = Rahmen_DiagrKlein.Bottom - (0.1 * Rahmen_DiagrKlein.Height + Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height)      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_4, Screen_x, Screen_y, GrafSaeuBreit, Math.Abs(GrafMinWert) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, Math.Abs(GrafMinWert) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_4, Screen_x, Screen_y, GrafSaeuBreit, CSng(Math.Abs(GrafMinWert) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(Math.Abs(GrafMinWert) / (GrafMaxWert + Math.Abs(GrafMinWert)) * Rahmen_DiagrKlein.Height * 0.8))          'Rahmen zeichnen
             ' The deficit bar grows downwards, so its caption goes above the zero line, higher by
             ' 2% of the frame height plus one measured line of the bold font.
             Screen_y = Rahmen_DiagrKlein.Bottom - (0.1 * Rahmen_DiagrKlein.Height + Math.Abs(GrafMinWert) / (Math.Abs(GrafMinWert) + GrafMaxWert) * 0.8 * Rahmen_DiagrKlein.Height) - (0.02 * Rahmen_DiagrKlein.Height) - Graph.MeasureString("X", DruckFontMittel_Fett).Height
@@ -337,7 +337,7 @@ Partial Public Class frmGrafik
             End If
         Else                                               'Kein Minuswert
             Screen_y = Rahmen_DiagrKlein.Bottom - 0.1 * Rahmen_DiagrKlein.Height      'Nullinie zeichnen
-            Graph.DrawLine(Pen_Schwarz, Screen_x, Screen_y, Rahmen_DiagrKlein.Right - 0.02 * Rahmen_DiagrKlein.Width, Screen_y)
+            Graph.DrawLine(Pen_Schwarz, Screen_x, Screen_y, CSng(Rahmen_DiagrKlein.Right - 0.02 * Rahmen_DiagrKlein.Width), Screen_y)
 
             '*** 1. Säule ***
             Screen_x = Rahmen_DiagrKlein.Left + GrafSaeuAb - GrafSaeuBreit / 2      'Position der Säule berechnen
@@ -346,8 +346,8 @@ Partial Public Class frmGrafik
             ' 300 and variable 200 give a balance of 500, and bars of 0.8, 0.24, 0.16 and 0.4
             ' times the height.
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - GrafSummeEin / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_1, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeEin / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeEin / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_1, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeEin / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeEin / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))          'Rahmen zeichnen
             ' Captions go at 92% of the frame height, 2% below the zero line.
             Screen_y = Rahmen_DiagrKlein.Top + 0.92 * Rahmen_DiagrKlein.Height
             Graph.DrawString(GrafStrings(0), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)   'Text
@@ -355,16 +355,16 @@ Partial Public Class frmGrafik
             '*** 2. Säule ***
             Screen_x = Screen_x + (Rahmen_DiagrKlein.Width - 2 * GrafSaeuAb) / 3      'Position der Säule berechnen
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - GrafSummeAusFix / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_2, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusFix / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusFix / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_2, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusFix / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusFix / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))          'Rahmen zeichnen
             Screen_y = Rahmen_DiagrKlein.Top + 0.92 * Rahmen_DiagrKlein.Height
             Graph.DrawString(GrafStrings(1), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)   'Text
 
             '*** 3. Säule ***
             Screen_x = Screen_x + (Rahmen_DiagrKlein.Width - 2 * GrafSaeuAb) / 3      'Position der Säule berechnen
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - GrafSummeAusVar / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height      'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_3, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusVar / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, GrafSummeAusVar / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_3, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusVar / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng(GrafSummeAusVar / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))          'Rahmen zeichnen
             Screen_y = Rahmen_DiagrKlein.Top + 0.92 * Rahmen_DiagrKlein.Height
             Graph.DrawString(GrafStrings(2), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)   'Text
 
@@ -373,8 +373,8 @@ Partial Public Class frmGrafik
             ' The fourth bar shows the surplus. A balance of exactly zero also lands in this case
             ' and gives a bar of zero height.
             Screen_y = Rahmen_DiagrKlein.Bottom - Rahmen_DiagrKlein.Height * 0.1 - (GrafSummeEin - GrafSummeAusVar - GrafSummeAusFix) / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height       'Säule zeichnen
-            Graph.FillRectangle(GrafSaeuBrush_4, Screen_x, Screen_y, GrafSaeuBreit, (GrafSummeEin - GrafSummeAusVar - GrafSummeAusFix) / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)
-            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, (GrafSummeEin - GrafSummeAusVar - GrafSummeAusFix) / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height)          'Rahmen zeichnen
+            Graph.FillRectangle(GrafSaeuBrush_4, Screen_x, Screen_y, GrafSaeuBreit, CSng((GrafSummeEin - GrafSummeAusVar - GrafSummeAusFix) / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))
+            Graph.DrawRectangle(Pen_Schwarz, Screen_x, Screen_y, GrafSaeuBreit, CSng((GrafSummeEin - GrafSummeAusVar - GrafSummeAusFix) / GrafMaxWert * 0.8 * Rahmen_DiagrKlein.Height))          'Rahmen zeichnen
             Screen_y = Rahmen_DiagrKlein.Top + 0.92 * Rahmen_DiagrKlein.Height
             ' Index 4 (surplus) is used here; index 3 (deficit) is used only in the negative case.
             Graph.DrawString(GrafStrings(4), DruckFontMittel_Fett, Brush_Schwarz, Screen_x, Screen_y)    'Text

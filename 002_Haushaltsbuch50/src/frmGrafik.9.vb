@@ -90,7 +90,7 @@ Partial Public Class frmGrafik
         Graph.DrawString(Groesse(0), DruckFontMittel_Fett, Brush_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05), Rahmen_DiagrGross.Top + ZeilenAbstMittel)
 
         'Begrenzungslinie
-        Graph.DrawLine(Pen_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05), Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height / 2) - (Rahmen_DiagrGross.Height * 0.05), Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65), Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height / 2) - (Rahmen_DiagrGross.Height * 0.05))
+        Graph.DrawLine(Pen_Schwarz, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05)), CSng(Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height / 2) - (Rahmen_DiagrGross.Height * 0.05)), CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65)), CSng(Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height / 2) - (Rahmen_DiagrGross.Height * 0.05)))
 
         ' A half whose total is zero gets only its heading and baseline. This also keeps the
         ' percentage division below from dividing by zero.
@@ -119,8 +119,8 @@ Partial Public Class frmGrafik
                 ' height.
                 Punkt_oben = Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height / 2) - (Rahmen_DiagrGross.Height * 0.05) - ((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
 
-                Graph.FillRectangle(Farbe_schraffiert, Punkt_rechts, Punkt_oben, Saeulenbreite, (((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
-                Graph.DrawRectangle(Pen_Schwarz, Punkt_rechts, Punkt_oben, Saeulenbreite, (((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
+                Graph.FillRectangle(Farbe_schraffiert, Punkt_rechts, Punkt_oben, Saeulenbreite, CSng((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65)))
+                Graph.DrawRectangle(Pen_Schwarz, Punkt_rechts, Punkt_oben, Saeulenbreite, CSng((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65)))
 
 
                 If GrafikStandardEinstellungen.AusgWerteAnzeigen = True Then
@@ -134,9 +134,9 @@ Partial Public Class frmGrafik
                 ' kleiner10Fix makes the "more" text appear only once.
                 If Punkt_links < Rahmen_DiagrGross.Top + (Rahmen_DiagrGross.Height / 2) - 2 * ZeilenAbstMittel Then
 
-                    Graph.FillRectangle(Farbe_schraffiert, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01), CSng(Punkt_links), Rahmen_DiagrGross.Width * 0.04, Rahmen_DiagrGross.Height * 0.015)
+                    Graph.FillRectangle(Farbe_schraffiert, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01)), CSng(Punkt_links), CSng(Rahmen_DiagrGross.Width * 0.04), CSng(Rahmen_DiagrGross.Height * 0.015))
 
-                    Graph.DrawRectangle(Pen_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01), CSng(Punkt_links), Rahmen_DiagrGross.Width * 0.04, Rahmen_DiagrGross.Height * 0.015)
+                    Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01)), CSng(Punkt_links), CSng(Rahmen_DiagrGross.Width * 0.04), CSng(Rahmen_DiagrGross.Height * 0.015))
 
 
                     Nenner(0) = ZeilenName(i) & ": "
@@ -149,7 +149,7 @@ Partial Public Class frmGrafik
                     Farbe_schraffiert.Color = Color.White
                     ' This box is painted after the name, so it covers the end of a long category
                     ' name that runs into the percentage column before the percentage is written.
-                    Graph.FillRectangle(Farbe_schraffiert, Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08), Punkt_links, Rahmen_DiagrGross.Width * 0.075, Graph.MeasureString("X", DruckFontMittel).Height)
+                    Graph.FillRectangle(Farbe_schraffiert, CSng(Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08)), Punkt_links, CSng(Rahmen_DiagrGross.Width * 0.075), Graph.MeasureString("X", DruckFontMittel).Height)
 
                     Graph.DrawString(Nenner(1), DruckFontMittel, Brush_Schwarz, Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08), Punkt_links)
 
@@ -181,7 +181,7 @@ Partial Public Class frmGrafik
         Graph.DrawString(Groesse(1), DruckFontMittel_Fett, Brush_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05), Rahmen_DiagrGross.Top + (Rahmen_DiagrGross.Height / 2) + ZeilenAbstMittel)
 
         'Begrenzungslinie
-        Graph.DrawLine(Pen_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05), Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height * 0.05), Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65), Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height * 0.05))
+        Graph.DrawLine(Pen_Schwarz, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.05)), CSng(Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height * 0.05)), CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65)), CSng(Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height * 0.05)))
 
         If Summe_Ausg_var > 0 Then
 
@@ -205,8 +205,8 @@ Partial Public Class frmGrafik
                 ' Its bars use the same scaling as the fixed half.
                 Punkt_oben = Rahmen_DiagrGross.Bottom - (Rahmen_DiagrGross.Height * 0.05) - ((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
 
-                Graph.FillRectangle(Farbe_schraffiert, Punkt_rechts, Punkt_oben, Saeulenbreite, (((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
-                Graph.DrawRectangle(Pen_Schwarz, Punkt_rechts, Punkt_oben, Saeulenbreite, (((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65))
+                Graph.FillRectangle(Farbe_schraffiert, Punkt_rechts, Punkt_oben, Saeulenbreite, CSng((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65)))
+                Graph.DrawRectangle(Pen_Schwarz, Punkt_rechts, Punkt_oben, Saeulenbreite, CSng((((Hoehe(i) / Maximum) * (Rahmen_DiagrGross.Height / 2)) * 0.65)))
 
                 If GrafikStandardEinstellungen.AusgWerteAnzeigen = True Then
                     WertString = Format(Hoehe(i), "0.00")
@@ -216,9 +216,9 @@ Partial Public Class frmGrafik
                 ' The variable legend stops two line spacings above the frame bottom.
                 If Punkt_links < Rahmen_DiagrGross.Bottom - (2 * ZeilenAbstMittel) Then
 
-                    Graph.FillRectangle(Farbe_schraffiert, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01), CSng(Punkt_links), Rahmen_DiagrGross.Width * 0.04, Rahmen_DiagrGross.Height * 0.015)
+                    Graph.FillRectangle(Farbe_schraffiert, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01)), CSng(Punkt_links), CSng(Rahmen_DiagrGross.Width * 0.04), CSng(Rahmen_DiagrGross.Height * 0.015))
 
-                    Graph.DrawRectangle(Pen_Schwarz, Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01), CSng(Punkt_links), Rahmen_DiagrGross.Width * 0.04, Rahmen_DiagrGross.Height * 0.015)
+                    Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrGross.Left + (Rahmen_DiagrGross.Width * 0.65) + (Rahmen_DiagrGross.Width * 0.01)), CSng(Punkt_links), CSng(Rahmen_DiagrGross.Width * 0.04), CSng(Rahmen_DiagrGross.Height * 0.015))
 
                     Nenner(0) = ZeilenName(i) & ": "
                     Nenner(1) = Format(Hoehe(i) / Summe_Ausg_var * 100, "0.0") & "%"
@@ -228,7 +228,7 @@ Partial Public Class frmGrafik
 
 
                     Farbe_schraffiert.Color = Color.White
-                    Graph.FillRectangle(Farbe_schraffiert, Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08), Punkt_links, Rahmen_DiagrGross.Width * 0.075, Graph.MeasureString("X", DruckFontMittel).Height)
+                    Graph.FillRectangle(Farbe_schraffiert, CSng(Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08)), Punkt_links, CSng(Rahmen_DiagrGross.Width * 0.075), Graph.MeasureString("X", DruckFontMittel).Height)
 
                     Graph.DrawString(Nenner(1), DruckFontMittel, Brush_Schwarz, Rahmen_DiagrGross.Right - (Rahmen_DiagrGross.Width * 0.08), Punkt_links)
 

@@ -273,4 +273,208 @@ Partial Public Class frmOptionen
         End If
     End Function
 
+    Private Sub Sprache_Einstellen_Optionen()
+
+        Select Case StandardEinstellungen.Sprache
+            Case "Deutsch"
+                Me.Text = "Optionen"
+                TabKateg.Text = "Kategorien"
+                grpKateg.Text = "Kategorien hinzufügen / entfernen"
+                cmdKatAendern.Text = "Ändern"
+                cmdKatEntf.Text = "&Entfernen"
+                cmdKatHinzfg.Text = "&Hinzufügen"
+                lblNeueKateg.Text = "Neue Kategorie"
+                lblUnterKateg.Text = "Unterkategorien"
+                lblKateg.Text = "Kategorien"
+                rdbEin.Text = "Einnahmen"
+                rdbAusFix.Text = "Fixe Ausgaben"
+                rdbAusVar.Text = "Variable Ausgaben"
+                tabWaehr.Text = "Währung"
+                grpWaehr.Text = "Währung hinzufügen / entfernen"
+                lnkKurse.Text = "aktuelle Umrechnungskurse aus dem Internet (www.google.de)"
+                cmdWaehrEntf.Text = "&Entfernen"
+                cmdWaehrHinzfg.Text = "&Hinzufügen"
+                lblFaktWaehr.Text = "Umrechnungsfaktor"
+                lblNameWaehr.Text = "Name (Kurzzeichen)"
+                lblStdWaehr.Text = "Standardwährung"
+                tabAllgem.Text = "Allgemein"
+                cmdEinAusFixSpeichernVerw.Text = "Verwalten"
+                chkEinnahmenSpeichern.Text = "Einnahmen automatisch übernehmen"
+                chkAusgFixSpeichern.Text = "Fixe Kosten automatisch übernehmen"
+                chkDefSpeichern.Text = "Default-Werte für Einnahmen und fixe Ausgaben speichern"
+                cmdSpaltenBreiteZurueck.Text = "Zurücksetzen"
+                chkSpaltBreiteSpeichern.Text = "Spaltenbreite automatisch speichern"
+                lblSprache.Text = "Sprache"
+                tabPunkte.Text = "Punktekonten"
+                lnkPunkteInfo.Text = "Informationen zu aktuellen Punktekonten aus dem Internet (www.google.de)"
+                cmdPunkteEntfernen.Text = "&Entfernen"
+                cmdPunkteHinzufuegen.Text = "&Hinzufügen"
+                lblLinkPkt.Text = "www-Link"
+                lblNamePkt.Text = "Name"
+                tabEinkListe.Text = "Einkaufsliste"
+                cmdEinkListeArtikelSpeichernZurueck.Text = "Zurücksetzen"
+                cmdEinkListeRhfZurueck.Text = "Zurücksetzen"
+                chkEinkListeArtikelSpeichern.Text = "Artikel speichern und automatisch vorschlagen"
+                chkEinkListeRhfSpeichern.Text = "Reihenfolge der Einkaufsliste speichern"
+                cmdOK.Text = "&OK"
+                cmdAbbrechen.Text = "&Abbrechen"
+            Case "English"
+                Me.Text = "Options"
+                TabKateg.Text = "Categories"
+                grpKateg.Text = "Add / remove categories"
+                cmdKatAendern.Text = "Change"
+                cmdKatEntf.Text = "&Remove"
+                cmdKatHinzfg.Text = "&Add"
+                lblNeueKateg.Text = "New category"
+                lblUnterKateg.Text = "Sub categories"
+                lblKateg.Text = "Categories"
+                rdbEin.Text = "Income"
+                rdbAusFix.Text = "Fix expenses"
+                rdbAusVar.Text = "Variable expenses"
+                tabWaehr.Text = "Currency"
+                grpWaehr.Text = "Add / remove currency"
+                lnkKurse.Text = "current exchange rates from the internet (www.google.de)"
+                cmdWaehrEntf.Text = "&Remove"
+                cmdWaehrHinzfg.Text = "&Add"
+                lblFaktWaehr.Text = "Conversion factor"
+                lblNameWaehr.Text = "Name (abbreviation)"
+                lblStdWaehr.Text = "Standard currency"
+                tabAllgem.Text = "General"
+                cmdEinAusFixSpeichernVerw.Text = "Manage"
+                chkEinnahmenSpeichern.Text = "Apply income automatically"
+                chkAusgFixSpeichern.Text = "Apply fix expenses automatically"
+                chkDefSpeichern.Text = "Save default values for income and fix expenses"
+                cmdSpaltenBreiteZurueck.Text = "Reset"
+                chkSpaltBreiteSpeichern.Text = "Save column width automatically"
+                lblSprache.Text = "Language"
+                tabPunkte.Text = "Bonus accounts"
+                lnkPunkteInfo.Text = "Information about current bonus accounts from the internet (www.google.de)"
+                cmdPunkteEntfernen.Text = "&Remove"
+                cmdPunkteHinzufuegen.Text = "&Add"
+                lblLinkPkt.Text = "www link"
+                lblNamePkt.Text = "Name"
+                tabEinkListe.Text = "Shopping list"
+                cmdEinkListeArtikelSpeichernZurueck.Text = "Reset"
+                cmdEinkListeRhfZurueck.Text = "Reset"
+                chkEinkListeArtikelSpeichern.Text = "Save articles and suggest them automatically"
+                chkEinkListeRhfSpeichern.Text = "Save the order of the shopping list"
+                cmdOK.Text = "&OK"
+                cmdAbbrechen.Text = "Cancel"
+            Case Else
+                Me.Text = "Optionen"
+                TabKateg.Text = "Kategorien"
+                grpKateg.Text = "Kategorien hinzufügen / entfernen"
+                cmdKatAendern.Text = "Ändern"
+                cmdKatEntf.Text = "&Entfernen"
+                cmdKatHinzfg.Text = "&Hinzufügen"
+                lblNeueKateg.Text = "Neue Kategorie"
+                lblUnterKateg.Text = "Unterkategorien"
+                lblKateg.Text = "Kategorien"
+                rdbEin.Text = "Einnahmen"
+                rdbAusFix.Text = "Fixe Ausgaben"
+                rdbAusVar.Text = "Variable Ausgaben"
+                tabWaehr.Text = "Währung"
+                grpWaehr.Text = "Währung hinzufügen / entfernen"
+                lnkKurse.Text = "aktuelle Umrechnungskurse aus dem Internet (www.google.de)"
+                cmdWaehrEntf.Text = "&Entfernen"
+                cmdWaehrHinzfg.Text = "&Hinzufügen"
+                lblFaktWaehr.Text = "Umrechnungsfaktor"
+                lblNameWaehr.Text = "Name (Kurzzeichen)"
+                lblStdWaehr.Text = "Standardwährung"
+                tabAllgem.Text = "Allgemein"
+                cmdEinAusFixSpeichernVerw.Text = "Verwalten"
+                chkEinnahmenSpeichern.Text = "Einnahmen automatisch übernehmen"
+                chkAusgFixSpeichern.Text = "Fixe Kosten automatisch übernehmen"
+                chkDefSpeichern.Text = "Default-Werte für Einnahmen und fixe Ausgaben speichern"
+                cmdSpaltenBreiteZurueck.Text = "Zurücksetzen"
+                chkSpaltBreiteSpeichern.Text = "Spaltenbreite automatisch speichern"
+                lblSprache.Text = "Sprache"
+                tabPunkte.Text = "Punktekonten"
+                lnkPunkteInfo.Text = "Informationen zu aktuellen Punktekonten aus dem Internet (www.google.de)"
+                cmdPunkteEntfernen.Text = "&Entfernen"
+                cmdPunkteHinzufuegen.Text = "&Hinzufügen"
+                lblLinkPkt.Text = "www-Link"
+                lblNamePkt.Text = "Name"
+                tabEinkListe.Text = "Einkaufsliste"
+                cmdEinkListeArtikelSpeichernZurueck.Text = "Zurücksetzen"
+                cmdEinkListeRhfZurueck.Text = "Zurücksetzen"
+                chkEinkListeArtikelSpeichern.Text = "Artikel speichern und automatisch vorschlagen"
+                chkEinkListeRhfSpeichern.Text = "Reihenfolge der Einkaufsliste speichern"
+                cmdOK.Text = "&OK"
+                cmdAbbrechen.Text = "&Abbrechen"
+        End Select
+
+    End Sub
+
+    ''' <summary>
+    ''' True, sobald die Temp-Daten des Dialogs von den aktuellen Daten abweichen.
+    ''' </summary>
+    Private Function Aenderung_Optionen() As Boolean
+        Dim i As Integer
+
+        If Aenderung_Kateg(TempKategEin, KategEin) Or Aenderung_Kateg(TempKategAusFix, KategAusFix) Or Aenderung_Kateg(TempKategAusVar, KategAusVar) Then
+            Return True
+        End If
+
+        'Einstellungen (Vollversion wird von Swap_StEinst nicht übernommen)
+        If TempStandardEinst.Sprache <> StandardEinstellungen.Sprache Or _
+           TempStandardEinst.KategDefWerte <> StandardEinstellungen.KategDefWerte Or _
+           TempStandardEinst.EinahmenSpeichern <> StandardEinstellungen.EinahmenSpeichern Or _
+           TempStandardEinst.AusgFixSpeichern <> StandardEinstellungen.AusgFixSpeichern Or _
+           TempStandardEinst.SpaltBreiteSpeichern <> StandardEinstellungen.SpaltBreiteSpeichern Or _
+           TempStandardEinst.EinkListeRhf <> StandardEinstellungen.EinkListeRhf Or _
+           TempStandardEinst.EinkListeArtikel <> StandardEinstellungen.EinkListeArtikel Or _
+           TempStandardEinst.StWaehrung.Name <> StandardEinstellungen.StWaehrung.Name Or _
+           TempStandardEinst.StWaehrung.Faktor <> StandardEinstellungen.StWaehrung.Faktor Then
+            Return True
+        End If
+
+        'Währungen
+        If UBound(TempWaehrung) <> UBound(Waehrung) Then Return True
+        For i = 0 To UBound(Waehrung)
+            If TempWaehrung(i).Name <> Waehrung(i).Name Or TempWaehrung(i).Faktor <> Waehrung(i).Faktor Or TempWaehrung(i).Datum <> Waehrung(i).Datum Then
+                Return True
+            End If
+        Next
+
+        'Punktekonten (nur in der Vollversion geladen)
+        If StandardEinstellungen.Vollversion = True Then
+            If TempTabPunkte.Rows.Count <> TabellePunkteKonten.Rows.Count Then Return True
+            For i = 0 To TabellePunkteKonten.Rows.Count - 1
+                For Each Spalte As String In New String() {"Name", "Punkte", "Datum", "Link"}
+                    If TempTabPunkte.Rows(i).Item(Spalte).ToString <> TabellePunkteKonten.Rows(i).Item(Spalte).ToString Then
+                        Return True
+                    End If
+                Next
+            Next
+        End If
+
+        Return EinkListeRhf_Reset Or EinkListeArt_Reset Or SpaltenBreite_Reset
+    End Function
+
+    ''' <summary>
+    ''' True, wenn sich zwei Kategoriesätze in Anzahl, Namen, Unterkategorien oder Default-Werten unterscheiden.
+    ''' </summary>
+    Private Function Aenderung_Kateg(ByVal Kateg_1() As Kateg, ByVal Kateg_2() As Kateg) As Boolean
+        Dim i, j As Integer
+
+        If IsNothing(Kateg_1) Or IsNothing(Kateg_2) Then
+            Return IsNothing(Kateg_1) <> IsNothing(Kateg_2)
+        End If
+        If UBound(Kateg_1) <> UBound(Kateg_2) Then Return True
+
+        For i = 0 To UBound(Kateg_1)
+            If Kateg_1(i).Name <> Kateg_2(i).Name Then Return True
+            If UBound(Kateg_1(i).UnterKateg) <> UBound(Kateg_2(i).UnterKateg) Or UBound(Kateg_1(i).DefWert) <> UBound(Kateg_2(i).DefWert) Then Return True
+            For j = 0 To UBound(Kateg_1(i).UnterKateg)
+                If Kateg_1(i).UnterKateg(j) <> Kateg_2(i).UnterKateg(j) Then Return True
+            Next
+            For j = 0 To UBound(Kateg_1(i).DefWert)
+                If Kateg_1(i).DefWert(j) <> Kateg_2(i).DefWert(j) Then Return True
+            Next
+        Next
+
+        Return False
+    End Function
+
 End Class

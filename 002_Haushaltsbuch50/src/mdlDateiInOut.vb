@@ -439,8 +439,9 @@ Module mdlDateiInOut
             StandardEinstellungen.DruckenMonat.DruckAusgTorte = Reader.ReadString
             StandardEinstellungen.DefaultAusg = Reader.ReadString
             StandardEinstellungen.SpaltBreiteSpeichern = Reader.ReadString
-            ' Column widths come from the file only when SpaltBreiteSpeichern is True. Otherwise
-            ' the fixed widths below are used.
+            ' The file always holds the 19 column widths. They are used only when
+            ' SpaltBreiteSpeichern is True; otherwise they are skipped and the fixed widths below
+            ' are used.
             If StandardEinstellungen.SpaltBreiteSpeichern Then
                 StandardEinstellungen.SpaltenBreite.BreiteEin_Kateg = Reader.ReadString
                 StandardEinstellungen.SpaltenBreite.BreiteEin_UnterKateg = Reader.ReadString
@@ -462,6 +463,9 @@ Module mdlDateiInOut
                 StandardEinstellungen.SpaltenBreite.BreitePunkte_Datum = Reader.ReadString
                 StandardEinstellungen.SpaltenBreite.BreitePunkte_Link = Reader.ReadString
             Else
+                For Spalte As Integer = 1 To 19
+                    Reader.ReadString()
+                Next
                 StandardEinstellungen.SpaltenBreite.BreiteEin_Kateg = 95
                 StandardEinstellungen.SpaltenBreite.BreiteEin_UnterKateg = 95
                 StandardEinstellungen.SpaltenBreite.BreiteEin_Datum = 70

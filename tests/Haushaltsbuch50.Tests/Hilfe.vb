@@ -1,0 +1,89 @@
+Imports System.Reflection
+
+''' <summary>
+''' Startet das Programm wie ein Benutzer in einem eigenen Datenordner und beantwortet seine Dialoge.
+''' </summary>
+Friend Module Hilfe
+
+    Private ReadOnly Antworten As New Queue(Of Action(Of Form))
+    Private ReadOnly Erledigt As New HashSet(Of Form)
+
+    ''' <summary>
+    ''' Neuer leerer Datenordner (HomePfad), dazu die Kategorien, die dort vor dem Start liegen sollen.
+    ''' </summary>
+    Friend Sub NeuerOrdner(Optional ByVal Kategorien As Boolean = True)
+        HomePfad = Path.Combine(Path.GetTempPath(), "hbtest_" & Guid.NewGuid.ToString("N")) & "\"
+        Create_Ordner()
+        KategEin = Nothing : KategAusFix = Nothing : KategAusVar = Nothing
+        If Kategorien Then
+            Kat_Write({Kat("Gehalt", "Lohn", "Bonus"), Kat("Zinsen", "Konto")}, "KategEin.hb")
+            Kat_Write({Kat("Wohnung", "Miete", "Strom")}, "KategAusFix.hb")
+            Kat_Write({Kat("Essen", "Markt", "Bäcker"), Kat("Auto", "Benzin")}, "KategAusVar.hb")
+        End If
+    End Sub
+
+    Friend Function Kat(ByVal Name As String, ByVal ParamArray UnterKateg() As String) As Kateg
+        Dim k As New Kateg
+        k.Name = Name
+        k.UnterKateg = UnterKateg.Concat({"break"}).ToArray
+        ReDim k.DefWert(UBound(k.UnterKateg))
+        Return k
+    End Function
+
+    ''' <summary>
+    ''' Öffnet das Hauptfenster wie beim Programmstart (Load läuft) im aktuellen HomePfad.
+    ''' </summary>
+    Friend Function Starte() As frmHaushaltsbuch_50
+        Dim f As New frmHaushaltsbuch_50
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Legt fest, was mit dem nächsten modalen Fenster (MsgBox oder ShowDialog) geschieht.
+    ''' </summary>
+    Friend Sub BeimDialog(ByVal Aktion As Action(Of Form))
+        Antworten.Enqueue(Aktion)
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               Dim Dlg As Form = Nothing
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal AndAlso f.Visible AndAlso Not Erledigt.Contains(f) Then Dlg = f
+                               Next
+                               If Dlg Is Nothing OrElse Antworten.Count = 0 Then Return
+                               t.Stop()
+                               Erledigt.Add(Dlg)
+                               Antworten.Dequeue()(Dlg)
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Beantwortet die nächste Meldung mit Antwort und merkt sich ihren Text in Meldungen.
+    ''' </summary>
+    Friend Meldungen As New List(Of String)
+    Friend Sub Antworte(ByVal Antwort As DialogResult)
+        BeimDialog(Sub(f)
+                       Meldungen.Add(MeldungsText(f))
+                       f.DialogResult = Antwort
+                   End Sub)
+    End Sub
+
+    Friend Function MeldungsText(ByVal f As Form) As String
+        Dim Feld = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Return If(Feld Is Nothing, f.Text, CStr(Feld.GetValue(f)))
+    End Function
+
+    ''' <summary>
+    ''' Löst ein Ereignis eines Steuerelements aus, wie es eine Eingabe täte (z.B. "OnKeyPress").
+    ''' </summary>
+    Friend Sub Ereignis(ByVal Ziel As Object, ByVal Methode As String, ByVal Args As EventArgs)
+        Ziel.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Args.GetType()}, Nothing).Invoke(Ziel, {Args})
+    End Sub
+
+    Friend Sub Enter(ByVal Ziel As Control)
+        Ereignis(Ziel, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+    End Sub
+
+End Module
