@@ -219,17 +219,19 @@ Public Class frmEintragAendern
                     End If
                 End If
             Case "AusgabenVar"
-                For m = 0 To UBound(KategAusVar)
-                    If KategAusVar(m).Name = cmbAendKat.Text Then
-                        Index = m
-                        Exit For
-                    End If
-                Next
-                If Index > -1 Then
-                    If UBound(KategAusVar(Index).UnterKateg) > 0 Then
-                        For l = 0 To UBound(KategAusVar(Index).UnterKateg) - 1
-                            cmbAendUntKat.Items.Add(KategAusVar(Index).UnterKateg(l))
-                        Next
+                If Not IsNothing(KategAusVar) Then
+                    For m = 0 To UBound(KategAusVar)
+                        If KategAusVar(m).Name = cmbAendKat.Text Then
+                            Index = m
+                            Exit For
+                        End If
+                    Next
+                    If Index > -1 Then
+                        If UBound(KategAusVar(Index).UnterKateg) > 0 Then
+                            For l = 0 To UBound(KategAusVar(Index).UnterKateg) - 1
+                                cmbAendUntKat.Items.Add(KategAusVar(Index).UnterKateg(l))
+                            Next
+                        End If
                     End If
                 End If
             Case Else

@@ -82,8 +82,59 @@ Friend Module Hilfe
         Ziel.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Args.GetType()}, Nothing).Invoke(Ziel, {Args})
     End Sub
 
+    ''' <summary>
+    ''' Schaltet im Speicher die Vollversion ein (nie über eine Datei) und lässt das Fenster seine
+    ''' Einstellungen dafür neu vornehmen, wie es sein Load in der Vollversion tut.
+    ''' </summary>
+    Friend Sub Vollversion(ByVal f As Form, ByVal ParamArray Einstellen() As String)
+        StandardEinstellungen.Vollversion = True
+        For Each Methode In Einstellen
+            f.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Ein Betrag als Text mit dem Dezimaltrennzeichen der laufenden Kultur, wie ihn ein Benutzer tippt.
+    ''' </summary>
+    Friend Function Betrag(ByVal Wert As Single) As String
+        Return CStr(Wert)
+    End Function
+
     Friend Sub Enter(ByVal Ziel As Control)
         Ereignis(Ziel, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
 
 End Module
+
+''' <summary>
+''' Schließt nach jedem Test alle noch offenen Fenster, wie beim Beenden des Programms.
+''' </summary>
+Public MustInherit Class FensterTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+            f.Close()
+        Next
+        StandardEinstellungen.Vollversion = False
+    End Sub
+
+    ''' <summary>
+    ''' Gibt im Hauptfenster einen Betrag ein wie ein Benutzer: Kategorie, Unterkategorie, Betrag, Enter.
+    ''' </summary>
+    Protected Sub Eingabe(ByVal f As frmHaushaltsbuch_50, ByVal Art As String, ByVal Kat As Integer, ByVal UntKat As Integer, ByVal Betrag As String)
+        If Art = "Einnahmen" Then
+            f.cmbEinKat.SelectedIndex = Kat : f.cmbEinUntKat.SelectedIndex = UntKat
+            f.txtEinBetrag.Text = Betrag : Enter(f.txtEinBetrag)
+        Else
+            If Art = "Fix" Then f.rdbAusFix.PerformClick() Else f.rdbAusVar.PerformClick()
+            f.cmbAusKat.SelectedIndex = Kat : f.cmbAusUntKat.SelectedIndex = UntKat
+            f.txtAusBetrag.Text = Betrag : Enter(f.txtAusBetrag)
+        End If
+    End Sub
+
+    Protected Function MonatsDatei(ByVal Praefix As String, ByVal Tag As Date) As String
+        Return HomePfad & "HBDaten\" & Praefix & "_" & Tag.Year & "_" & Tag.Month & ".hb"
+    End Function
+
+End Class
