@@ -113,6 +113,16 @@ Partial Public Class frmOptionen
 
                 Swap_TabPunkteKonten(TabellePunkteKonten, TempTabPunkte)
 
+                ' Zurückgesetzte Spaltenbreiten übernimmt das Hauptfenster beim nächsten Aufbau der Tabellen.
+                If SpaltenBreite_Reset = True Then
+                    With StandardEinstellungen.SpaltenBreite
+                        .BreiteEin_Kateg = 95 : .BreiteEin_UnterKateg = 95 : .BreiteEin_Datum = 70 : .BreiteEin_Betrag = 70 : .BreiteEin_Waehr = 55
+                        .BreiteAusFix_Kateg = 95 : .BreiteAusFix_UnterKateg = 95 : .BreiteAusFix_Datum = 70 : .BreiteAusFix_Betrag = 70 : .BreiteAusFix_Waehr = 55
+                        .BreiteAusVar_Kateg = 95 : .BreiteAusVar_UnterKateg = 95 : .BreiteAusVar_Datum = 70 : .BreiteAusVar_Betrag = 70 : .BreiteAusVar_Waehr = 55
+                        .BreitePunkte_Name = 105 : .BreitePunkte_Punkte = 70 : .BreitePunkte_Datum = 70 : .BreitePunkte_Link = 145
+                    End With
+                End If
+
                 ' Shopping-list order and articles are only cleared and written once the user has
                 ' confirmed. The reset flags alone change nothing.
                 If EinkListeRhf_Reset = True Then

@@ -349,7 +349,7 @@ Partial Public Class frmOptionen
         TempStandardEinst.Sprache = cmbSprache.Text
     End Sub
 
-    Private Sub chkDefSpeichern_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkDefSpeichern_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDefSpeichern.CheckedChanged
         TempStandardEinst.KategDefWerte = chkDefSpeichern.Checked
     End Sub
 

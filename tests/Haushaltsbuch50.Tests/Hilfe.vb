@@ -5,7 +5,7 @@ Imports System.Reflection
 ''' </summary>
 Friend Module Hilfe
 
-    Private ReadOnly Antworten As New Queue(Of Action(Of Form))
+    Friend ReadOnly Antworten As New Queue(Of Action(Of Form))
     Private ReadOnly Erledigt As New HashSet(Of Form)
 
     ''' <summary>
@@ -100,6 +100,10 @@ Friend Module Hilfe
         Return CStr(Wert)
     End Function
 
+    Friend Sub Klick(ByVal Ziel As Control)
+        Ereignis(Ziel, "OnClick", EventArgs.Empty)
+    End Sub
+
     Friend Sub Enter(ByVal Ziel As Control)
         Ereignis(Ziel, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
     End Sub
@@ -117,6 +121,7 @@ Public MustInherit Class FensterTest
             f.Close()
         Next
         StandardEinstellungen.Vollversion = False
+        Antworten.Clear()
     End Sub
 
     ''' <summary>
