@@ -172,7 +172,10 @@ Partial Public Class frmDrucken
                     Graph.DrawRectangle(Pen_Schwarz, MonthGrafikRect)
 
         'Leere Grafik beenden
-            If DruckSummeEinnahmen = 0 And DruckSummeAusgabenFix = 0 And DruckSummeAusgabenVar = 0 Then Exit Sub
+            If DruckSummeEinnahmen = 0 And DruckSummeAusgabenFix = 0 And DruckSummeAusgabenVar = 0 Then
+                Fertig = True
+                Exit Sub
+            End If
 
         'Max und min bestimmen
             Max = Math.Max(DruckSummeEinnahmen, DruckSummeAusgabenFix)

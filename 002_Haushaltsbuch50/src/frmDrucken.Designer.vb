@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmDrucken
     Inherits System.Windows.Forms.Form
 
@@ -16,7 +17,7 @@ Partial Public Class frmDrucken
     Private ZeilenAbstMittel_Fett As Single
     Private ZeilenAbstMittel As Single
     Private RelKopfHoehe As Single
-    Private SpaltenBreite() As Single
+    Private SpaltenBreite(4) As Single
     Private X_Start As Single
     Private Y_Start As Single
     Private DruckSummeEinnahmen As Single
@@ -27,8 +28,8 @@ Partial Public Class frmDrucken
     Private TeilDruckFertig_GraphMonat As Boolean
     Private TeilDruckFertig_GraphAusg As Boolean
 
-    Private TabName_Deutsch() As String
-    Private TabName_English() As String
+    Private TabName_Deutsch(2) As String
+    Private TabName_English(2) As String
 
     Private DruckenTabelleEinnahmen As DataTable
     Private ViewDruckenTabelleEinnahmen As DataView

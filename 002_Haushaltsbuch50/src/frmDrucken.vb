@@ -4,7 +4,18 @@ Partial Public Class frmDrucken
 
 #Region "DruckenFenster"
 
-    Private Sub frmDrucken_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDrucken_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        'Druckobjekte (Kopfhöhe in Zeilen der großen fetten Schrift)
+        DruckFontGross = New Font("Arial", 16)
+        DruckFontGross_Fett = New Font("Arial", 16, FontStyle.Bold)
+        DruckFontMittel = New Font("Arial", 10)
+        DruckFontMittel_Fett = New Font("Arial", 10, FontStyle.Bold)
+        DruckFontKlein = New Font("Arial", 8)
+        Brush_Schwarz = New SolidBrush(Color.Black) : Brush_Grau = New SolidBrush(Color.Gray)
+        Brush_Rot = New SolidBrush(Color.Red) : Brush_Weiss = New SolidBrush(Color.White)
+        Pen_Schwarz = New Pen(Color.Black) : Pen_Grau = New Pen(Color.Gray)
+        RelKopfHoehe = 2
+
         ' Filling the period list ends with SelectedIndex = 0, which raises
         ' cmbZeitraum_SelectedIndexChanged; that handler rewrites the title with the month and
         ' lays out the window before the next line runs.
@@ -34,11 +45,7 @@ Partial Public Class frmDrucken
         Einstellen_Version_Drucken()
     End Sub
 
-    ''' <summary>
-    ''' There is no Handles clause, so this runs only where it is attached to the Closed event; the
-    ''' same holds for frmDrucken_Load.
-    ''' </summary>
-    Private Sub frmDrucken_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDrucken_Closed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Closed
         '--------------------------------------------------------------
         '   Druckeinstellung beim letzten Schließen werden gesichert!
         '--------------------------------------------------------------
@@ -342,7 +349,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleEinnahmen.Columns.Add("Unterkategorie")
                 DruckenTabelleEinnahmen.Columns.Add("Datum")
                 DruckenTabelleEinnahmen.Columns.Add("Betrag")
-                DruckenTabelleEinnahmen.Columns.Add("Waehrung")
+                DruckenTabelleEinnahmen.Columns.Add("Währung")
             Case "English"
                 'Spaltenüberschriften definieren und hinzufügen
                 DruckenTabelleEinnahmen.Columns.Add("Category")
@@ -356,7 +363,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleEinnahmen.Columns.Add("Unterkategorie")
                 DruckenTabelleEinnahmen.Columns.Add("Datum")
                 DruckenTabelleEinnahmen.Columns.Add("Betrag")
-                DruckenTabelleEinnahmen.Columns.Add("Waehrung")
+                DruckenTabelleEinnahmen.Columns.Add("Währung")
         End Select
         ' The types are set while the table is still empty, so copied values are stored as Date
         ' and Single. Columns added by name alone stay String.
@@ -383,7 +390,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleAusgabenFix.Columns.Add("Unterkategorie")
                 DruckenTabelleAusgabenFix.Columns.Add("Datum")
                 DruckenTabelleAusgabenFix.Columns.Add("Betrag")
-                DruckenTabelleAusgabenFix.Columns.Add("Waehrung")
+                DruckenTabelleAusgabenFix.Columns.Add("Währung")
             Case "English"
                 'Spaltenüberschriften definieren und hinzufügen
                 DruckenTabelleAusgabenFix.Columns.Add("Category")
@@ -397,7 +404,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleAusgabenFix.Columns.Add("Unterkategorie")
                 DruckenTabelleAusgabenFix.Columns.Add("Datum")
                 DruckenTabelleAusgabenFix.Columns.Add("Betrag")
-                DruckenTabelleAusgabenFix.Columns.Add("Waehrung")
+                DruckenTabelleAusgabenFix.Columns.Add("Währung")
         End Select
         DruckenTabelleAusgabenFix.Columns(2).DataType = GetType(Date)
         DruckenTabelleAusgabenFix.Columns(3).DataType = GetType(Single)
@@ -420,7 +427,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleAusgabenVariabel.Columns.Add("Unterkategorie")
                 DruckenTabelleAusgabenVariabel.Columns.Add("Datum")
                 DruckenTabelleAusgabenVariabel.Columns.Add("Betrag")
-                DruckenTabelleAusgabenVariabel.Columns.Add("Waehrung")
+                DruckenTabelleAusgabenVariabel.Columns.Add("Währung")
             Case "English"
                 'Spaltenüberschriften definieren und hinzufügen
                 DruckenTabelleAusgabenVariabel.Columns.Add("Category")
@@ -434,7 +441,7 @@ Partial Public Class frmDrucken
                 DruckenTabelleAusgabenVariabel.Columns.Add("Unterkategorie")
                 DruckenTabelleAusgabenVariabel.Columns.Add("Datum")
                 DruckenTabelleAusgabenVariabel.Columns.Add("Betrag")
-                DruckenTabelleAusgabenVariabel.Columns.Add("Waehrung")
+                DruckenTabelleAusgabenVariabel.Columns.Add("Währung")
         End Select
         DruckenTabelleAusgabenVariabel.Columns(2).DataType = GetType(Date)
         DruckenTabelleAusgabenVariabel.Columns(3).DataType = GetType(Single)

@@ -4,10 +4,22 @@ Partial Public Class frmGrafik
     Inherits System.Windows.Forms.Form
 
     Private Sub frmGrafik_Load(ByVal sender As System.Object, _
-                               ByVal e As System.EventArgs)
+                               ByVal e As System.EventArgs) _
+                               Handles MyBase.Load
 
         'Dient zum Anzeigen if frmHauptfenster, if Form skaliert wurde
         mdlDateiInOut.FormGrafik = Me
+
+        'Druckobjekte (Kopfhöhe in Zeilen der großen fetten Schrift)
+        DruckFontGross = New Font("Arial", 16)
+        DruckFontGross_Fett = New Font("Arial", 16, FontStyle.Bold)
+        DruckFontMittel = New Font("Arial", 10)
+        DruckFontMittel_Fett = New Font("Arial", 10, FontStyle.Bold)
+        DruckFontKlein = New Font("Arial", 8)
+        Brush_Schwarz = New SolidBrush(Color.Black) : Brush_Grau = New SolidBrush(Color.Gray)
+        Brush_Rot = New SolidBrush(Color.Red) : Brush_Weiss = New SolidBrush(Color.White)
+        Pen_Schwarz = New Pen(Color.Black) : Pen_Grau = New Pen(Color.Gray)
+        RelKopfHoehe = 2
 
         'Stellt die Sprache ein
         Call Einstellen_Sprache_Grafik()
@@ -41,7 +53,8 @@ Partial Public Class frmGrafik
     End Sub
 
     Private Sub frmGrafik_Closed(ByVal sender As Object, _
-                                 ByVal e As System.EventArgs)
+                                 ByVal e As System.EventArgs) _
+                                 Handles Me.Closed
 
         'HINWEIS (muss für Hauptfenster gelten! Andernfalls Fehler!)
 
@@ -449,6 +462,9 @@ Partial Public Class frmGrafik
         'Sprache einstellen
         Call Einstellen_Sprache_Grafik()
 
+        'CheckListen initialisieren
+        Call Initialisiere_CheckEntwListen(mdlDateiInOut.JahresEntwicklung)
+
         'Entwicklung befüllen
         Call Befuelle_EntwicklungsListe(mdlDateiInOut.JahresEntwicklung)
 
@@ -737,6 +753,7 @@ Partial Public Class frmGrafik
                                                               mdlDateiInOut.GrafikBenutzTabelleAusgabenVar)
                                     Else
                                         If mdlDateiInOut.GrafikBenutzTyp = 4 Then
+                                            Call Zeichne_Entwicklung()
                                         End If
                                     End If
                                 End If

@@ -21,7 +21,17 @@ Public Class frmGrafikKategorie
     ''' have, the menus are filled next, and the drawing call sets the title again from the filled
     ''' captions.
     ''' </summary>
-    Private Sub frmGrafikKategorie_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmGrafikKategorie_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' *** Druckobjekte (Kopfhöhe in Zeilen der großen fetten Schrift) ***
+        DruckFontGross = New Font("Arial", 16)
+        DruckFontGross_Fett = New Font("Arial", 16, FontStyle.Bold)
+        DruckFontMittel = New Font("Arial", 10)
+        DruckFontMittel_Fett = New Font("Arial", 10, FontStyle.Bold)
+        DruckFontKlein = New Font("Arial", 8)
+        Brush_Schwarz = New SolidBrush(Color.Black) : Brush_Grau = New SolidBrush(Color.Gray) : Brush_Weiss = New SolidBrush(Color.White)
+        Pen_Schwarz = New Pen(Color.Black)
+        RelKopfHoehe = 2
+
         ' *** Sprachauswahl für Form GrafikKategorie ***
         Sprache_Einstellen_GrafikKateg()
 
@@ -48,7 +58,7 @@ Public Class frmGrafikKategorie
     ''' <summary>
     ''' Enables the Kategorien menu on FormGrafik again when this window closes.
     ''' </summary>
-    Private Sub frmGrafikKategorie_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmGrafikKategorie_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' *** Untermenü Kategorien freigeben ***
         FormGrafik.mnuKategorien.Enabled = True
     End Sub
