@@ -20,7 +20,10 @@ Public Class GrafikTests
     Friend Shared Function Drucke(ByVal Dokument As PrintDocument, ByVal Start As Action) As Integer
         Dim Seiten As Integer = 0
         Dokument.PrintController = New PreviewPrintController
-        AddHandler Dokument.PrintPage, Sub(s, e) Seiten += 1
+        AddHandler Dokument.PrintPage, Sub(s, e)
+                                           Seiten += 1
+                                           If Seiten >= 50 Then e.Cancel = True
+                                       End Sub
         Antworte(DialogResult.OK)
         Start()
         Return Seiten
