@@ -132,17 +132,17 @@ Public Class frmExport
                 Case "Deutsch"
                     header = "Kategorie;Unterkategorie;Datum;Betrag;Waehrung"
                 Case "English"
-                    header = "Category;Sub_category;Date;Amont;Currency"
+                    header = "Category;Sub category;Date;Amount;Currency"
                 Case Else
                     header = "Kategorie;Unterkategorie;Datum;Betrag;Waehrung"
             End Select
         End If
         'Bestimmt den Zeitbereich:
         If rdbMonat.Checked Then
-            ' The span runs from Datum's own day, not from the 1st, to the last day of that month.
+            ' The span runs from the 1st to the last day of Datum's month.
             Start_Ende(0) = Datum.Year
             Start_Ende(1) = Datum.Month
-            Start_Ende(2) = Datum.Day
+            Start_Ende(2) = 1
             Ende(0) = Datum.Year
             Ende(1) = Datum.Month
             ' GetDaysInMonth keeps the end day valid. For example, February gives 29 in a leap

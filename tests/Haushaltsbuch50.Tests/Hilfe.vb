@@ -100,6 +100,15 @@ Friend Module Hilfe
         Return CStr(Wert)
     End Function
 
+    ''' <summary>
+    ''' Trägt im offenen Datei-Dialog den Dateinamen ein und klickt Öffnen/Speichern, wie ein Benutzer.
+    ''' </summary>
+    Friend Sub DateiWaehlen(ByVal Dialog As FileDialog, ByVal Datei As String)
+        Dim Feld = Function(Name As String) GetType(FileDialog).GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Dialog)
+        DirectCast(Feld("fileNameComboBox"), ComboBox).Text = Datei
+        DirectCast(Feld("openSaveButton"), Button).PerformClick()
+    End Sub
+
     Friend Sub Klick(ByVal Ziel As Control)
         Ereignis(Ziel, "OnClick", EventArgs.Empty)
     End Sub
