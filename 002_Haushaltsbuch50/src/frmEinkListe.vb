@@ -525,7 +525,7 @@ Public Class frmEinkListe
         If IdxErsetzen > -1 Then                                        'muss der alte Eintrag entfernt werden
             For Cnt6 = 0 To UBound(EinkListeReihenfolge)
                 If Not (IdxErsetzen = Cnt6) Then                        'diesen nicht speichern
-                    If Cnt6 = 0 Then                                    'erster Eintrag
+                    If Cnt6 = 0 Or (Cnt6 = 1 And IdxErsetzen = 0) Then  'erster behaltener Eintrag
                         ReDim EinkListRef(0)
                     Else
                         ReDim Preserve EinkListRef(UBound(EinkListRef) + 1)
