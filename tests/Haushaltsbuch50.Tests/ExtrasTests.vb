@@ -131,7 +131,7 @@ Public Class ExtrasTests
         Assert.NotEqual("", i.LinkLabel1.Text)
         Assert.Contains("Info", i.Text)
         For Each Seite In {"index.html", "index_eng.html", "vollvers.html", "vollvers_eng.html"}
-            Assert.True(File.Exists(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Source", "Hilfe", Seite)), Seite)
+            Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(ExtrasTests).Assembly.Location), "Source", "Hilfe", Seite)), Seite)
         Next
     End Sub
 

@@ -147,6 +147,7 @@ Public Class GrafikTests
                                    g.cmdSelekt.PerformClick()
                                    Haken = g.lstKateg.CheckedItems.Count
                                End Sub)
+        Muster.Dispose()
         Assert.Equal("50.00|30.00", Werte)
         Assert.Equal("Zinsen", Liste)
         Assert.Equal(2, Haken)

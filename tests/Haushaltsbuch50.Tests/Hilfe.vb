@@ -6,7 +6,7 @@ Imports System.Reflection
 Friend Module Hilfe
 
     Friend ReadOnly Antworten As New Queue(Of Action(Of Form))
-    Private ReadOnly Erledigt As New HashSet(Of Form)
+    Friend ReadOnly Erledigt As New HashSet(Of Form)
 
     ''' <summary>
     ''' Neuer leerer Datenordner (HomePfad), dazu die Kategorien, die dort vor dem Start liegen sollen.
@@ -131,6 +131,11 @@ Public MustInherit Class FensterTest
         Next
         StandardEinstellungen.Vollversion = False
         Antworten.Clear()
+        ' Geschlossene Dialoge freigeben, damit Mono sie nicht erst im Finalizer aufräumt.
+        For Each f In Erledigt
+            f.Dispose()
+        Next
+        Erledigt.Clear()
     End Sub
 
     ''' <summary>
