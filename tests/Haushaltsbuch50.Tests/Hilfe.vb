@@ -126,10 +126,10 @@ Public MustInherit Class FensterTest
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        StandardEinstellungen.Vollversion = False
         For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
             f.Close()
         Next
-        StandardEinstellungen.Vollversion = False
         Antworten.Clear()
         ' Geschlossene Dialoge freigeben, damit Mono sie nicht erst im Finalizer aufräumt.
         For Each f In Erledigt
