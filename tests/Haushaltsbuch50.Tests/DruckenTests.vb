@@ -10,7 +10,7 @@ Public Class DruckenTests
     End Sub
 
     Private Function Seiten(ByVal d As frmDrucken) As Integer
-        Return GrafikTests.Drucke(d.prtDocHaupt, Sub() d.cmdDrucken.PerformClick())
+        Return Drucke(d.prtDocHaupt, Sub() d.cmdDrucken.PerformClick())
     End Function
 
     <Fact>

@@ -87,7 +87,7 @@ Public Class ExtrasTests
         Antworte(DialogResult.Yes)
         l.cmdLoeschen.PerformClick()
         Assert.Equal("Milch,Eier", String.Join(",", TabelleEinkaufsListe.AsEnumerable_Namen))
-        Assert.Equal(1, GrafikTests.Drucke(l.prtDocEinkListe, Sub() l.cmdDrucken.PerformClick()))
+        Assert.Equal(1, Drucke(l.prtDocEinkListe, Sub() l.cmdDrucken.PerformClick()))
 
         l.cmdOK.PerformClick()
         Assert.True(f.mnuEinkliste.Enabled)

@@ -1,5 +1,3 @@
-Imports System.Drawing.Printing
-
 Public Class GrafikTests
     Inherits FensterTest
 
@@ -13,21 +11,6 @@ Public Class GrafikTests
                    End Sub)
         Menue.PerformClick()
     End Sub
-
-    ''' <summary>
-    ''' Druckt ein Dokument über den Druckdialog des Programms in eine Vorschau und zählt die Seiten.
-    ''' </summary>
-    Friend Shared Function Drucke(ByVal Dokument As PrintDocument, ByVal Start As Action) As Integer
-        Dim Seiten As Integer = 0
-        Dokument.PrintController = New PreviewPrintController
-        AddHandler Dokument.PrintPage, Sub(s, e)
-                                           Seiten += 1
-                                           If Seiten >= 50 Then e.Cancel = True
-                                       End Sub
-        Antworte(DialogResult.OK)
-        Start()
-        Return Seiten
-    End Function
 
     Private Function Monatsdaten() As frmHaushaltsbuch_50
         NeuerOrdner()

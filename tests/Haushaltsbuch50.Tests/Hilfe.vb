@@ -101,6 +101,21 @@ Friend Module Hilfe
     End Function
 
     ''' <summary>
+    ''' Druckt ein Dokument über den Druckdialog des Programms in eine Vorschau und zählt die Seiten.
+    ''' </summary>
+    Friend Function Drucke(ByVal Dokument As Drawing.Printing.PrintDocument, ByVal Start As Action) As Integer
+        Dim Seiten As Integer = 0
+        Dokument.PrintController = New Drawing.Printing.PreviewPrintController
+        AddHandler Dokument.PrintPage, Sub(s, e)
+                                           Seiten += 1
+                                           If Seiten >= 50 Then e.Cancel = True
+                                       End Sub
+        Antworte(DialogResult.OK)
+        Start()
+        Return Seiten
+    End Function
+
+    ''' <summary>
     ''' Trägt im offenen Datei-Dialog den Dateinamen ein und klickt Öffnen/Speichern, wie ein Benutzer.
     ''' </summary>
     Friend Sub DateiWaehlen(ByVal Dialog As FileDialog, ByVal Datei As String)
