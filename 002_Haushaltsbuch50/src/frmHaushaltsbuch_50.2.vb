@@ -524,6 +524,9 @@ Partial Public Class frmHaushaltsbuch_50
         ' Opens the options dialog on its fourth tab, which is index 3.
         OptionenForm.tabOptionen.SelectedIndex = 3
         OptionenForm.ShowDialog()
+
+        ' Added or removed accounts show as soon as the modal dialog has closed.
+        Einstellen_DatenTabellen_Haupt()
     End Sub
 
 #End Region

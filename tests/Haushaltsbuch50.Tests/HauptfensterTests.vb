@@ -216,11 +216,17 @@ Public Class HauptfensterTests
 
         Dim Reiter As Integer = -1
         BeimDialog(Sub(d)
-                       Reiter = DirectCast(d, frmOptionen).tabOptionen.SelectedIndex
-                       DirectCast(d, frmOptionen).cmdAbbrechen.PerformClick()
+                       Dim o = DirectCast(d, frmOptionen)
+                       Reiter = o.tabOptionen.SelectedIndex
+                       o.txtPunkteName.Text = "Meilen"
+                       o.cmdPunkteHinzufuegen.PerformClick()
+                       Antworte(DialogResult.Yes)
+                       o.cmdOK.PerformClick()
                    End Sub)
         f.cmdVerwalten.PerformClick()
         Assert.Equal(3, Reiter)
+        Assert.Equal(2, f.grdPunkteKonten.Rows.Count)
+        Assert.Equal("Meilen", f.grdPunkteKonten(0, 1).Value)
     End Sub
 
 End Class
