@@ -106,9 +106,10 @@ Partial Public Class frmHaushaltsbuch_50
 
     Private Sub cmbEinUntKat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbEinUntKat.SelectedIndexChanged
         If StandardEinstellungen.KategDefWerte And Not IsNothing(KategEin) Then
-            ' cmbEinKat.SelectedIndex is used here without a check, so a category has to be
-            ' selected whenever the subcategory selection changes while defaults are on.
-            If cmbEinUntKat.SelectedIndex < 0 Then
+            ' Without a selected category there is no default, so the amount box is cleared.
+            If cmbEinKat.SelectedIndex < 0 Then
+                txtEinBetrag.Text = ""
+            ElseIf cmbEinUntKat.SelectedIndex < 0 Then
                 If Not KategEin(cmbEinKat.SelectedIndex).DefWert(0) = 0 Then
                     txtEinBetrag.Text = Format(KategEin(cmbEinKat.SelectedIndex).DefWert(0), "0.00")
                 Else
@@ -158,7 +159,9 @@ Partial Public Class frmHaushaltsbuch_50
 
     Private Sub cmbAusUntKat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbAusUntKat.SelectedIndexChanged
         If StandardEinstellungen.KategDefWerte And Not IsNothing(KategAusFix) And rdbAusFix.Checked = True Then
-            If cmbAusUntKat.SelectedIndex < 0 Then
+            If cmbAusKat.SelectedIndex < 0 Then
+                txtAusBetrag.Text = ""
+            ElseIf cmbAusUntKat.SelectedIndex < 0 Then
                 If Not KategAusFix(cmbAusKat.SelectedIndex).DefWert(0) = 0 Then
                     txtAusBetrag.Text = Format(KategAusFix(cmbAusKat.SelectedIndex).DefWert(0), "0.00")
                 Else
@@ -342,6 +345,7 @@ Partial Public Class frmHaushaltsbuch_50
                 ' cleared as soon as the dialog closes.
                 AktuelleTabelle = "Einnahmen"
                 frmEintragAEin.ShowDialog()
+                frmEintragAEin.Dispose()
                 AktuelleTabelle = ""
                 ' ZwischenSumme also reports failure as -1. The subtotal is recomputed because the
                 ' edit may have changed a selected row.
@@ -526,8 +530,8 @@ Partial Public Class frmHaushaltsbuch_50
     ''' <summary>
     ''' Total expenses are the sum of the two expense labels, for example 120.50 + 79.50 = 200.00.
     ''' The labels are written with Format under the current culture and parsed back with CSng under
-    ''' the same culture, so the decimal separator round-trips. This handler is attached only to the
-    ''' fixed-expenses label, so a change to the variable label alone does not update the total.
+    ''' the same culture, so the decimal separator round-trips. This handler serves the
+    ''' fixed-expenses label; lblTabAusVarSumme_TextChanged does the same for the variable label.
     ''' </summary>
     Private Sub lblTabAusFixSumme_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblTabAusFixSumme.TextChanged
         If Not lblTabAusFixSumme.Text = "" And Not lblTabAusVarSumme.Text = "" Then
