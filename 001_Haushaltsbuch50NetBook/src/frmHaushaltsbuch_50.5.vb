@@ -194,13 +194,13 @@ Partial Public Class frmHaushaltsbuch_50
     End Sub
     Private Sub grdPunkteKonten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPunkteKonten.Click
         Dim i As Integer
-        ' The threshold is the form's screen position plus the nested control offsets plus the
-        ' widths of columns 0 to 2. Any click to the right of it opens column 3 of every selected
-        ' row. MouseMove uses the same formula, so change both together.
-        If System.Windows.Forms.Cursor.Position.X >= Me.Location.X + tabTabelle.Location.X + tabPunkteKonten.Location.X + grdPunkteKonten.Location.X + grdPunkteKonten.Columns(0).Width + grdPunkteKonten.Columns(1).Width + grdPunkteKonten.Columns(2).Width Then
+        ' The cursor is mapped into the grid, and a click on column 3 or higher opens column 3 of
+        ' every selected row that holds a link. MouseMove uses the same test, so change both
+        ' together.
+        If grdPunkteKonten.HitTest(grdPunkteKonten.PointToClient(System.Windows.Forms.Cursor.Position).X, grdPunkteKonten.PointToClient(System.Windows.Forms.Cursor.Position).Y).ColumnIndex >= 3 Then
             If grdPunkteKonten.Rows.Count > 0 Then
                 For i = 0 To grdPunkteKonten.Rows.Count - 1
-                    If grdPunkteKonten.Rows(i).Selected = True Then
+                    If grdPunkteKonten.Rows(i).Selected = True AndAlso Not IsDBNull(grdPunkteKonten(3, i).Value) AndAlso CStr(grdPunkteKonten(3, i).Value) <> "" Then
                         System.Diagnostics.Process.Start(CStr(grdPunkteKonten(3, i).Value))
                     End If
                 Next i
@@ -210,7 +210,7 @@ Partial Public Class frmHaushaltsbuch_50
     Private Sub grdPunkteKonten_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPunkteKonten.MouseMove
         ' This uses the same threshold as Click, so the hand cursor appears exactly where a click
         ' opens the link.
-        If System.Windows.Forms.Cursor.Position.X >= Me.Location.X + tabTabelle.Location.X + tabPunkteKonten.Location.X + grdPunkteKonten.Location.X + grdPunkteKonten.Columns(0).Width + grdPunkteKonten.Columns(1).Width + grdPunkteKonten.Columns(2).Width Then
+        If grdPunkteKonten.HitTest(grdPunkteKonten.PointToClient(System.Windows.Forms.Cursor.Position).X, grdPunkteKonten.PointToClient(System.Windows.Forms.Cursor.Position).Y).ColumnIndex >= 3 Then
             Me.Cursor = Cursors.Hand
         Else
             Me.Cursor = Cursors.Default
