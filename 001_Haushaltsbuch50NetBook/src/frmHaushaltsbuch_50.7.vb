@@ -182,11 +182,13 @@ Partial Public Class frmHaushaltsbuch_50
             If TabelleUebernahme.Rows.Count > 0 Then
                 For iZeile = 0 To TabelleUebernahme.Rows.Count - 1
 
-                    ' Only month numbers are compared, so the start year is ignored. Example:
+                    ' Months are counted from the start date, years included, and months before
+                    ' the start are skipped. Example:
                     ' start in March, interval 3, Datum in September gives 6, and 6 Mod 3 = 0, so
                     ' the item is due. The interval in column 5 must not be 0.
-                    i = Datum.Month - CDate(TabelleUebernahme.Rows(iZeile).Item(2)).Month
-                    If i Mod TabelleUebernahme.Rows(iZeile).Item(5) = 0 Then
+                    i = (Datum.Year - CDate(TabelleUebernahme.Rows(iZeile).Item(2)).Year) * 12 _
+                        + Datum.Month - CDate(TabelleUebernahme.Rows(iZeile).Item(2)).Month
+                    If i >= 0 AndAlso i Mod TabelleUebernahme.Rows(iZeile).Item(5) = 0 Then
                         NeueZeile = Tabelle.NewRow
                         NeueZeile.Item(0) = TabelleUebernahme.Rows(iZeile).Item(0)
                         NeueZeile.Item(1) = TabelleUebernahme.Rows(iZeile).Item(1)
