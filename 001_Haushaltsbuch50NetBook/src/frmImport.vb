@@ -167,8 +167,9 @@ Public Class frmImport
                                MsgBoxStyle.OkOnly, MsgTitle)
                     End If
                     Exit Sub
+                Finally
+                    FileReader.Close()
                 End Try ' Read Nummern
-                FileReader.Close()
             Catch ex As Exception
                 If StandardEinstellungen.Sprache = "Deutsch" Then
                     MsgBox("Inhalt der Datei kann nicht gelesen werden!", _
