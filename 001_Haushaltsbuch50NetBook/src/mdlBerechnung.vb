@@ -170,15 +170,15 @@ Module mdlBerechnung
             'Wenn bis zum Ende der Summentabelle keine Übereinstimmung mit der Kaegorie gefunden wurde, dann neue kategorie anlegen
             If Ende = True Then
                 'Neue Kategorie 'Zuordnung nicht zugeordneter Kategorien verhindern
-                If SummeAusg_Betrag(0) = 0 Then
+                If UBound(SummeAusg_Name) = 0 AndAlso String.IsNullOrEmpty(SummeAusg_Name(0)) AndAlso SummeAusg_Betrag(0) = 0 Then
                     'Prüfen, ob Umrechnungsfaktor Umrechnung ermittelt wurde
                     If Umrechnungsfaktor = 0 Then
                         'Wenn nicht abbrechen, Betrag=-1 = Keine Umrechnung möglich
                         SummeAusg_Name(UBound(SummeAusg_Name)) = Kat
                         SummeAusg_Betrag(UBound(SummeAusg_Betrag)) = -1
                     Else
-                        ' A zero amount in slot 0 is taken as the empty slot left by ReDim (0), so
-                        ' that slot is filled instead of growing the arrays.
+                        ' A single slot 0 with no name and a zero amount is taken as the empty slot
+                        ' left by ReDim (0), so that slot is filled instead of growing the arrays.
                         SummeAusg_Name(UBound(SummeAusg_Name)) = Kat
                         SummeAusg_Betrag(UBound(SummeAusg_Betrag)) = Tabelle.Rows(i)(3) * Umrechnungsfaktor
                     End If
