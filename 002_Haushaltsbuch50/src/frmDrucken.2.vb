@@ -10,6 +10,14 @@ Partial Public Class frmDrucken
         Breite = prtDocHaupt.DefaultPageSettings.PaperSize.Width
         Hoehe = prtDocHaupt.DefaultPageSettings.PaperSize.Height
 
+        'Die Breite und die Höhe muss bei Landscape getauscht werden. Diesen Fehler behebt die folgende Anweisung.
+        If prtDocHaupt.DefaultPageSettings.Landscape = True Then
+            Dim x As Integer
+            x = Breite
+            Breite = Hoehe
+            Hoehe = x
+        End If
+
         ' Paper size and margins come from DefaultPageSettings and share its units, hundredths of
         ' an inch.
         RandLinks = prtDocHaupt.DefaultPageSettings.Margins.Left
@@ -75,15 +83,6 @@ Partial Public Class frmDrucken
         TabName_English(2) = "Variable expenses"
 
 
-        'Die Breite und die Höhe muss bei Landscape getauscht werden. Diesen Fehler behebt die folgende Anweisung.
-        If prtDocHaupt.DefaultPageSettings.Landscape = True Then
-            Dim x As Integer
-            x = Breite
-            Breite = Hoehe
-            Hoehe = x
-        End If
-
-
         'Hier wird der Kopf mit dem Text ausgegeben.
         e.Graphics.FillRectangle(Brush_Grau, Rahmen_Kopf)
         e.Graphics.DrawRectangle(Pen_Schwarz, Rahmen_Kopf)
@@ -101,74 +100,74 @@ Partial Public Class frmDrucken
                     ' Each title is centred by starting at the middle of the header minus half the
                     ' measured text width. It is centred vertically using half the height of "X".
                     e.Graphics.DrawString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                        e.Graphics.MeasureString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross).Width / 2), _
+                        e.Graphics.MeasureString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                         Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf cmbZeitraum.SelectedIndex = 1 Then
                     e.Graphics.DrawString("Zusammenfassung für " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                        e.Graphics.MeasureString("Zusammenfassung für " & Datum.Year, DruckFontGross).Width / 2), _
+                        e.Graphics.MeasureString("Zusammenfassung für " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                         Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf chkAlleDaten.Checked = True Then
                     e.Graphics.DrawString("Zusammenfassung aller Daten", DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                        e.Graphics.MeasureString("Zusammenfassung aller Daten", DruckFontGross).Width / 2), _
+                        e.Graphics.MeasureString("Zusammenfassung aller Daten", DruckFontGross_Fett).Width / 2), _
                         Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 Else
                     ' The dates are built as day.month.year without leading zeros, so day 5 of
                     ' month 3 comes out as "5.3." followed by the year.
                     e.Graphics.DrawString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                        e.Graphics.MeasureString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), _
+                        e.Graphics.MeasureString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), _
                         Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 End If
 
                 'Hier wird die Seitennummerirung ausgegeben.
-                e.Graphics.DrawString("Seite " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Me.Height)
+                e.Graphics.DrawString("Seite " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Hoehe)
 
 
             Case "English"
 
                 If cmbZeitraum.SelectedIndex = 0 Then
                     e.Graphics.DrawString("Overview of " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Overview of " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Overview of " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf cmbZeitraum.SelectedIndex = 1 Then
                     e.Graphics.DrawString("Overview of " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Overview of " & Datum.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Overview of " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf chkAlleDaten.Checked = True Then
                     e.Graphics.DrawString("Overview of all data", DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Overview of all data", DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Overview of all data", DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 Else
                     e.Graphics.DrawString("Overview of " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Overview of " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Overview of " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 End If
 
                 'Hier wird die Seitennummerirung ausgegeben.
-                e.Graphics.DrawString("Page " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Me.Height)
+                e.Graphics.DrawString("Page " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Hoehe)
 
 
             Case Else
 
                 If cmbZeitraum.SelectedIndex = 0 Then
                     e.Graphics.DrawString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Zusammenfassung für " & MonthName(Datum.Month) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf cmbZeitraum.SelectedIndex = 1 Then
                     e.Graphics.DrawString("Zusammenfassung für " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Zusammenfassung für " & Datum.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Zusammenfassung für " & Datum.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 ElseIf chkAlleDaten.Checked = True Then
                     e.Graphics.DrawString("Zusammenfassung aller Daten", DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Zusammenfassung aller Daten", DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Zusammenfassung aller Daten", DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 Else
                     e.Graphics.DrawString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, Rahmen_Kopf.Left + (Rahmen_Kopf.Width / 2) - ( _
-                                e.Graphics.MeasureString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), _
+                                e.Graphics.MeasureString("Zusammenfassung für " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), _
                                 Rahmen_Kopf.Top + (Rahmen_Kopf.Height / 2) - (e.Graphics.MeasureString("X", DruckFontGross).Height / 2))
                 End If
 
                 'Hier wird die Seitennummerirung ausgegeben.
-                e.Graphics.DrawString("Seite " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Me.Height)
+                e.Graphics.DrawString("Seite " & Seite + 1, DruckFontKlein, Brush_Schwarz, RandLinks, Rahmen_Tabelle_SeiteX.Bottom + 0.02 * Hoehe)
 
 
         End Select
