@@ -199,6 +199,8 @@ Partial Public Class frmDrucken
                                 Y_Start = Rahmen_Tabelle_SeiteX.Top + 0.5 * ZeilenAbstMittel_Fett
                             Else
                                 Fertig = True
+                                Index_Zeile = 0
+                                Index_Tab = 0
                             End If
                         Else
                             ' The first two tables always ask for another page, even when the row
@@ -434,6 +436,8 @@ Partial Public Class frmDrucken
                                 Y_Start = Rahmen_Tabelle_SeiteX.Top + 0.5 * ZeilenAbstMittel_Fett
                             Else
                                 Fertig = True
+                                Index_Zeile = 0
+                                Index_Tab = 0
                             End If
                         Else
                             Fertig = False
