@@ -25,6 +25,8 @@ Partial Public Class frmDrucken
             Dim MonthGrafikRect As Rectangle
             Dim WidthSaeule, WidthSaeule_Minus, GrafikBedeutungX As Single
 
+        Try
+
         'Überschriften bestimmen--------------------------------------------------------------
 
                 If Not chkDruckenTabUebers.Checked And Not chkDruckenTabGesamt.Checked Then
@@ -99,65 +101,65 @@ Partial Public Class frmDrucken
                             If cmbZeitraum.SelectedIndex = 0 Then
 
                                 'Month
-                                    Graph.DrawString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf cmbZeitraum.SelectedIndex = 1 Then
 
                                 'Year
-                                    Graph.DrawString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & CStr(Datum.Year), DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf chkAlleDaten.Checked Then
 
                                 'alle Tage
-                                    Graph.DrawString("Übersicht aller Daten", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht aller Daten", DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht aller Daten", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht aller Daten", DruckFontGross_Fett).Width / 2), Y_Start)
 
                             Else
 
                                 'Period
-                                    Graph.DrawString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), Y_Start)
                             End If
                         Case "English"
                             If cmbZeitraum.SelectedIndex = 0 Then
 
                                 'Month
-                                    Graph.DrawString("Overview " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Overview " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf cmbZeitraum.SelectedIndex = 1 Then
 
                                 'Year
-                                    Graph.DrawString("Overview " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & CStr(Datum.Year), DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Overview " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & CStr(Datum.Year), DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf chkAlleDaten.Checked Then
 
                                 'alle Tage
-                                    Graph.DrawString("Overview of all data", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview of all data", DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Overview of all data", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview of all data", DruckFontGross_Fett).Width / 2), Y_Start)
 
                             Else
 
                                 'Period
-                                    Graph.DrawString("Overview " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Overview " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Overview " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " until " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), Y_Start)
                             End If
                         ' Unknown language settings print the German heading.
                         Case Else
                             If cmbZeitraum.SelectedIndex = 0 Then
 
                                 'Month
-                                    Graph.DrawString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & DateAndTime.MonthName(Datum.Month, False) & " " & Datum.Year, DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf cmbZeitraum.SelectedIndex = 1 Then
 
                                 'Year
-                                    Graph.DrawString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & CStr(Datum.Year), DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & CStr(Datum.Year), DruckFontGross_Fett).Width / 2), Y_Start)
 
                             ElseIf chkAlleDaten.Checked Then
 
                                 'alle Tage
-                                    Graph.DrawString("Übersicht aller Daten", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht aller Daten", DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht aller Daten", DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht aller Daten", DruckFontGross_Fett).Width / 2), Y_Start)
 
                             Else
 
                                 'Period
-                                    Graph.DrawString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross).Width / 2), Y_Start)
+                                    Graph.DrawString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett, Brush_Schwarz, CSng(Rahmen_Kopf.Left + Rahmen_Kopf.Width / 2 - Graph.MeasureString("Übersicht " & dtpStart.Value.Day & "." & dtpStart.Value.Month & "." & dtpStart.Value.Year & " bis " & dtpEnde.Value.Day & "." & dtpEnde.Value.Month & "." & dtpEnde.Value.Year, DruckFontGross_Fett).Width / 2), Y_Start)
                             End If
                     End Select
 
@@ -369,6 +371,13 @@ Partial Public Class frmDrucken
             ' The next content continues below the chart frame.
             Y_Start = MonthGrafikRect.Bottom
             Fertig = True
+
+        Finally
+            BrushEin.Dispose()
+            BrushAusV_fix.Dispose()
+            BrushAusV_var.Dispose()
+            BrushAusN.Dispose()
+        End Try
 
     End Sub
 
