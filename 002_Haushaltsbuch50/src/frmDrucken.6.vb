@@ -81,6 +81,7 @@ Partial Public Class frmDrucken
             '--------------------------------------------------------------------------------------
             Y_Start = Rahmen_Tabelle_SeiteX.Top - ZeilenAbstMittel_Fett
             Fertig = False
+            brushFarbe.Dispose()
             Exit Sub
         End If
 
@@ -170,6 +171,7 @@ Partial Public Class frmDrucken
             '--------------------------------------------------------------------------------------
             Y_Start = Rahmen_Tabelle_SeiteX.Top - ZeilenAbstMittel_Fett
             Fertig = False
+            brushFarbe.Dispose()
             Exit Sub
         End If
 
@@ -195,6 +197,7 @@ Partial Public Class frmDrucken
                 WinkelAlt = 0
                 ' Makes the variable chart's colours start again at the first colour.
                 j = 0
+                TextAusgabe = False
 
                 Dim y1 As Single = r_OverTable.Top + ZeilenAbstMittel
                 For i = 0 To UBound(Gruppe_Einnahme)
@@ -238,6 +241,7 @@ Partial Public Class frmDrucken
             ' Set only after both charts are drawn, which ends this part of the report.
             Fertig = True
         End If
+        brushFarbe.Dispose()
     End Sub
 
 #End Region
