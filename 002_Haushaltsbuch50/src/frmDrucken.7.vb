@@ -201,6 +201,7 @@ Partial Public Class frmDrucken
                     'X_Start: Y-Position um korrekt Y-Position nach oben auszurichten
                     Dim Platzbuedarf As Single = (Rahmen_Tabelle_SeiteX.Width * 0.6) / ((UBound(AusgabenstringInhalt) * 1.5 + 2))
                     If DruckSummeAusgabenVar > 0 Then
+                        Zeilenumbruch = False
                         Y_Legende = Rahmen.Top + ZeilenAbstMittel
                         Dim Monatsgraphhoehe As Single = AusgabenarrayInhalt(0)
                         For I = 0 To UBound(AusgabenarrayInhalt) 'Monatscharts
@@ -242,6 +243,7 @@ Partial Public Class frmDrucken
                 End If
             End If
         End If
+        Brush.Dispose()
 
     End Sub
 
