@@ -15,6 +15,7 @@ Public Class frmEinAusFixAend
         ' below only exist afterwards, and it resets Me.Text to the base title that the entry name
         ' is appended to.
         Call Sprache_Einstellen_EinAusFixAend()
+        nudMonate.Minimum = 1
 
         If FormEinAusFixVerw.tabVerwalten.SelectedIndex = 0 Then ' -> Einnahmen werden gerade verwaltet
             If FormEinAusFixVerw.grdEinnahmen.Rows.Count > 0 Then ' -> es gibt überhaupt Einnahmen
@@ -61,9 +62,8 @@ Public Class frmEinAusFixAend
                             Call cmbIntervall_SelectedIndexChanged(sender, e)
                             ' This must follow the call above, because
                             ' cmbIntervall_SelectedIndexChanged resets nudMonate to 2 whenever
-                            ' index 4 is chosen. nudMonate keeps the NumericUpDown default range
-                            ' of 0 to 100, so a stored interval outside it raises an exception
-                            ' here.
+                            ' index 4 is chosen. nudMonate has a range of 1 to 100, so a stored
+                            ' interval outside it raises an exception here.
                             nudMonate.Value = TabelleEinnahmenUebernahme.Rows(SelIndex)(5)
                     End Select
                 End If
