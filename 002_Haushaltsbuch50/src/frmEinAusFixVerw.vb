@@ -36,6 +36,7 @@ Public Class frmEinAusFixVerw
                 Anzeige_Tabellen_EinAusFixVerw(grdEinnahmen, TabelleEinnahmenUebernahme, TabelleEinnahmenUebernahmeAnzeige, ViewTabEinnahmenUebernahmeAnzeige)
             End If
         End If
+        AendernFormular.Dispose()
 
     End Sub
 
@@ -64,6 +65,7 @@ Public Class frmEinAusFixVerw
                 Anzeige_Tabellen_EinAusFixVerw(grdAusFix, TabelleAusgabenFixUebernahme, TabelleAusgabenFixUebernahmeAnzeige, ViewTabAusgabenFixUebernahmeAnzeige)
             End If
         End If
+        AendernFormular.Dispose()
 
     End Sub
 
