@@ -275,7 +275,12 @@ Partial Public Class frmGrafik
 
         ' With nothing positive to show, the chart would divide by zero. The page then ends with
         ' only the empty chart frame: no axis, legend or bars.
-        If SaeulenMax <= 0 Then Exit Sub
+        If SaeulenMax <= 0 Then
+            UebersSaeulenPinselNormal1.Dispose()
+            UebersSaeulenPinselNormal2.Dispose()
+            UebersSaeulenPinselNormal3.Dispose()
+            Exit Sub
+        End If
 
         xPosition = CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.02)
         ' Each month takes three bar widths: a gap, the income bar and the expense bar. Example:
@@ -289,14 +294,14 @@ Partial Public Class frmGrafik
         ' The legend frame spans 12.5% to 87.5% of the width. Each swatch is 0.09375 wide, spaced
         ' 0.25 apart, and its text starts 0.0125 after the swatch ends.
         Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.125), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.75), CSng(Rahmen_DiagrKlein.Height * 0.1))
-        Graph.FillRectangle(UebersSaeulenPinselNormal1, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.15625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
-        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.15625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.FillRectangle(UebersSaeulenPinselNormal1, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.15625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.15625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
         Graph.DrawString(Elemente(0), DruckFontMittel, Brush_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.2625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.075))
-        Graph.FillRectangle(UebersSaeulenPinselNormal2, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.40625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
-        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.40625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.FillRectangle(UebersSaeulenPinselNormal2, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.40625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.40625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
         Graph.DrawString(Elemente(1), DruckFontMittel, Brush_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.5125), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.075))
-        Graph.FillRectangle(UebersSaeulenPinselNormal3, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.65625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
-        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.65625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Width * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.FillRectangle(UebersSaeulenPinselNormal3, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.65625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
+        Graph.DrawRectangle(Pen_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.65625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.05), CSng(Rahmen_DiagrKlein.Width * 0.09375), CSng(Rahmen_DiagrKlein.Height * 0.04))
         Graph.DrawString(Elemente(2), DruckFontMittel, Brush_Schwarz, CSng(Rahmen_DiagrKlein.Left + Rahmen_DiagrKlein.Width * 0.7625), CSng(Rahmen_DiagrKlein.Top + Rahmen_DiagrKlein.Height * 0.075))
         For i = 0 To 11
             ' This is the gap before the month's income bar.
@@ -326,10 +331,14 @@ Partial Public Class frmGrafik
             Else
                 ' Skipped months still advance by the same two bar slots, so the following months
                 ' stay in their places.
-                xPosition += (2 * SaeulenBreite)
+                xPosition += SaeulenBreite
             End If
             xPosition += SaeulenBreite
         Next
+
+        UebersSaeulenPinselNormal1.Dispose()
+        UebersSaeulenPinselNormal2.Dispose()
+        UebersSaeulenPinselNormal3.Dispose()
 
     End Sub
 
