@@ -474,6 +474,8 @@ Partial Public Class frmGrafik
 				Loop
 			End If
 		End If
+		SollBrush.Dispose()
+		SollPen.Dispose()
 
 	End Sub
 
