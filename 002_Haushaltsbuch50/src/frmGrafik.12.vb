@@ -169,6 +169,7 @@ Partial Public Class frmGrafik
                 J += 1
             Next
         End If
+        BrushEin.Dispose()
 
     End Sub
     ''' <summary>
@@ -317,6 +318,7 @@ Partial Public Class frmGrafik
                 J += 1
             Next
         End If
+        BrushEin.Dispose()
 
     End Sub
 
