@@ -151,17 +151,19 @@ Partial Public Class frmGrafik
             ' and Y_Max 10 labels them 2.5, 5, 7.5 and 10.
             Starth = HeightTop - (HeightTop - HeightBottom) / StepFakt * i
             Graph.DrawLine(PenSchwarz, WidthLeft, Starth, WidthLeft + 2, Starth)
-            ' Each label is built from the previous, already rounded label, so the rounding
-            ' carries over. With Y_Max 1 and StepFakt 3 the step is 0.333, and the labels read
-            ' 0.3, 0.6 and 0.9. The text from Format is turned back into a Single, so a result
+            ' Each label is rounded from the scale value Step_Y * i, so no rounding carries
+            ' over. With Y_Max 1 and StepFakt 3 the labels read 0.3, 0.7 and 1. The text from Format is turned back into a Single, so a result
             ' like "5.0" is drawn as "5".
-            If Taeller_Y + Step_Y - CInt(Taeller_Y + Step_Y) = 0 Then
-                Taeller_Y = Format(Taeller_Y + Step_Y, "0")
+            If Step_Y * i - CInt(Step_Y * i) = 0 Then
+                Taeller_Y = Format(Step_Y * i, "0")
             Else
-                Taeller_Y = Format(Taeller_Y + Step_Y, "0.0")
+                Taeller_Y = Format(Step_Y * i, "0.0")
             End If
             Graph.DrawString(CStr(Taeller_Y), FontNumb, BrushSchwarz, WidthLeft - Graph.MeasureString(CStr(Taeller_Y), FontNumb).Width, Starth - Graph.MeasureString(CStr(Taeller_Y), FontNumb).Height / 2)
         Next
+        FontNumb.Dispose()
+        BrushSchwarz.Dispose()
+        PenSchwarz.Dispose()
     End Sub
 
     Private Sub Skaliere_Drucken_Diagramm_Y(ByRef Graph As System.Drawing.Graphics, ByVal Y_Max As Single, ByVal StepFakt As Integer)
@@ -182,12 +184,12 @@ Partial Public Class frmGrafik
             Starth = HeightTop - (HeightTop - HeightBottom) / StepFakt * i
             ' The tick is 2 % of the frame width long, so it scales with the printed frame.
             Graph.DrawLine(Pen_Schwarz, WidthLeft, Starth, CSng(WidthLeft + Rahmen_DiagrKlein.Width * 0.02), Starth)
-            ' Same carried rounding as on screen: each label adds Step_Y to the previous rounded
-            ' label, not to the exact value.
-            If Taeller_Y + Step_Y - CInt(Taeller_Y + Step_Y) = 0 Then
-                Taeller_Y = Format(Taeller_Y + Step_Y, "0")
+            ' Same as on screen: each label is rounded from the exact scale value, not from the
+            ' previous rounded label.
+            If Step_Y * i - CInt(Step_Y * i) = 0 Then
+                Taeller_Y = Format(Step_Y * i, "0")
             Else
-                Taeller_Y = Format(Taeller_Y + Step_Y, "0.0")
+                Taeller_Y = Format(Step_Y * i, "0.0")
             End If
             Graph.DrawString(CStr(Taeller_Y), DruckFontMittel, Brush_Schwarz, WidthLeft - Graph.MeasureString(CStr(Taeller_Y), DruckFontMittel).Width, Starth - Graph.MeasureString(CStr(Taeller_Y), DruckFontMittel).Height / 2)
         Next
