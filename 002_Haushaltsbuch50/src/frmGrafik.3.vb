@@ -250,9 +250,17 @@ Partial Public Class frmGrafik
 
         ' A value of -1 in any of the three sums means there is nothing to chart. The box is then
         ' left empty after the refresh above.
-        If GrafSummeEin = -1 Or GrafSummeAusFix = -1 Or GrafSummeAusVar = -1 Then Return        'Ende: Kontrolle Einnahmen/Ausgaben
         ' All three sums at zero would make Maximum zero and every bar height a division by zero.
-        If GrafSummeEin = 0 And GrafSummeAusFix = 0 And GrafSummeAusVar = 0 Then Return         'Ende: Kontrolle Einnahmen/Ausgaben
+        If (GrafSummeEin = -1 Or GrafSummeAusFix = -1 Or GrafSummeAusVar = -1) Or (GrafSummeEin = 0 And GrafSummeAusFix = 0 And GrafSummeAusVar = 0) Then        'Ende: Kontrolle Einnahmen/Ausgaben
+            PenLinie.Dispose()
+            FontText.Dispose()
+            BrushText.Dispose()
+            GrafEinBrush.Dispose()
+            GrafAusFixBrush.Dispose()
+            GrafAusVarBrush.Dispose()
+            GrafUeberBrush.Dispose()
+            Return
+        End If
 
         ' Drawing through CreateGraphics is not kept by the box and disappears at its next
         ' repaint, so every change of data or size needs a new call.
@@ -499,7 +507,15 @@ Partial Public Class frmGrafik
         Next
 
         ' Without any positive converted value there is no scale. The box stays cleared.
-        If Maximum <= 0 Then Return                         'Ende: Kontrolle Einnahmen/Ausgaben
+        If Maximum <= 0 Then                                'Ende: Kontrolle Einnahmen/Ausgaben
+            PenLinie.Dispose()
+            FontText.Dispose()
+            BrushText.Dispose()
+            GrafEinBrush.Dispose()
+            GrafAusFixBrush.Dispose()
+            GrafAusVarBrush.Dispose()
+            Return
+        End If
 
         Grafik = picGrafik.CreateGraphics
         Grafik.ScaleTransform(picGrafik.Width / 160, picGrafik.Height / 100)
@@ -570,6 +586,13 @@ Partial Public Class frmGrafik
             End If
             MaximalBreite = MaximalBreite + (StandardBreite * 3)
         Next
+        Grafik.Dispose()
+        PenLinie.Dispose()
+        FontText.Dispose()
+        BrushText.Dispose()
+        GrafEinBrush.Dispose()
+        GrafAusFixBrush.Dispose()
+        GrafAusVarBrush.Dispose()
 
     End Sub
 
