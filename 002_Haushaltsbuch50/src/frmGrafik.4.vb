@@ -92,8 +92,10 @@ Partial Public Class frmGrafik
 		' nothing is drawn. If only one is zero, only that half is skipped by the "> 0" checks
 		' further down.
 		If SngSummeb = -1 Or SngAusschnittGes = -1 Then
+			GrafikObjekteFreigeben(bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
 			Exit Sub
 		ElseIf SngSummeb = 0 And SngAusschnittGes = 0 Then
+			GrafikObjekteFreigeben(bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
 			Exit Sub
 		End If
 
@@ -256,6 +258,7 @@ Partial Public Class frmGrafik
 				n += 1
 			Next
 		End If
+		GrafikObjekteFreigeben(g, bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
 	End Sub
 
 	''' <summary>
@@ -319,8 +322,10 @@ Partial Public Class frmGrafik
 		GesamtSumme(TabelleVar, SngAusschnittGes)
 
 		If SngSummeb = -1 Or SngAusschnittGes = -1 Then
+			GrafikObjekteFreigeben(bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
 			Exit Sub
 		ElseIf SngSummeb = 0 And SngAusschnittGes = 0 Then
+			GrafikObjekteFreigeben(bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
 			Exit Sub
 		End If
 
@@ -490,6 +495,13 @@ Partial Public Class frmGrafik
 				n += 1
 			Next
 		End If
+		GrafikObjekteFreigeben(g, bsh, bs, fntAusgabetext, fntAusgabeGrafikText, fntUeberschrift, bsUeberschrift)
+	End Sub
+
+	Private Sub GrafikObjekteFreigeben(ByVal ParamArray Objekte() As IDisposable)
+		For Each Objekt As IDisposable In Objekte
+			If Objekt IsNot Nothing Then Objekt.Dispose()
+		Next
 	End Sub
 
 End Class
