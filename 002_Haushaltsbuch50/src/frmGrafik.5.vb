@@ -170,6 +170,7 @@ Partial Public Class frmGrafik
         picGrafik.BackColor = GrafikStandardEinstellungen.EntwHintergrundfarbe
         picGrafik.Refresh()
         g = picGrafik.CreateGraphics
+        Try
         g.ScaleTransform(picGrafik.Width / 224, picGrafik.Height / 100)
         'Achsen zeichnen:
         g.DrawLine(AchsenPen, 20, 90, 175, 90)
@@ -477,6 +478,15 @@ Partial Public Class frmGrafik
                 If j > 9 Then j = 0
             Next i
         End If
+
+        Finally
+            g.Dispose()
+            AchsenFont.Dispose()
+            AchsenFarbe.Dispose()
+            TempBrush.Dispose()
+            TempPen.Dispose()
+            AchsenPen.Dispose()
+        End Try
 
     End Sub
 End Class
