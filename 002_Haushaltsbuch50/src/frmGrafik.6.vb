@@ -108,7 +108,12 @@ Partial Public Class frmGrafik
                 Start = Ende
                 j += 1
             Next
+            GraphicsObj.Dispose()
         End If
+        Pen.Dispose()
+        Bursh.Dispose()
+        Font.Dispose()
+        Bursch.Dispose()
     End Sub
     Private Sub Zeichne_Einnahmen_Saeule(ByVal TabelleEin As DataTable)
         Dim GraphicsObj As Graphics
@@ -213,7 +218,12 @@ Partial Public Class frmGrafik
                 End If
                 j += 1
             Next
+            GraphicsObj.Dispose()
         End If
+        Pen.Dispose()
+        Bursh.Dispose()
+        Font.Dispose()
+        Bursch.Dispose()
     End Sub
 #End Region
 
@@ -225,6 +235,12 @@ Partial Public Class frmGrafik
         'Druckbereich ermitteln
         Breite = prtDocGrafik.DefaultPageSettings.PaperSize.Width
         Hoehe = prtDocGrafik.DefaultPageSettings.PaperSize.Height
+        ' For landscape, Breite and Hoehe are exchanged before the frames are computed.
+        If prtDocGrafik.DefaultPageSettings.Landscape Then
+            TempHoehe = Breite
+            Breite = Hoehe
+            Hoehe = TempHoehe
+        End If
         RandLinks = prtDocGrafik.DefaultPageSettings.Margins.Left
         RandRechts = prtDocGrafik.DefaultPageSettings.Margins.Right
         RandOben = prtDocGrafik.DefaultPageSettings.Margins.Top
@@ -271,15 +287,6 @@ Partial Public Class frmGrafik
         Rahmen_DiagrKleinOben.Y = Rahmen_Kopf.Bottom + (Hoehe * 0.02)
         Rahmen_DiagrKleinOben.Width = Rahmen_Kopf.Width
         Rahmen_DiagrKleinOben.Height = Rahmen_DiagrGross.Height * 0.5
-
-        ' The frames above were computed from the unswapped paper size, so they always use
-        ' portrait dimensions. Only code running after this point sees Breite and Hoehe exchanged
-        ' for landscape.
-        If prtDocGrafik.DefaultPageSettings.Landscape Then
-            TempHoehe = Breite
-            Breite = Hoehe
-            Hoehe = TempHoehe
-        End If
 
         ' The first checked menu item decides the page. If none is checked, GrafikBenutzTyp
         ' selects: 1 overview, 2 income, 3 expenses, any other positive value development.
