@@ -279,6 +279,7 @@ Partial Public Class frmGrafik
                 Winkelfarbe = Winkelfarbe + 1
             Next laufzahl
         End If
+        Brush.Dispose()
     End Sub
 
 End Class
