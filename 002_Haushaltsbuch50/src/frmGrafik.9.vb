@@ -245,6 +245,8 @@ Partial Public Class frmGrafik
             Next
 
         End If
+
+        Farbe_schraffiert.Dispose()
     End Sub
 
 
