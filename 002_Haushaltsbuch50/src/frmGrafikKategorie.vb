@@ -779,7 +779,12 @@ Public Class frmGrafikKategorie
                 GruppAnzGes = WinkelNeu
                 AnzZaehler = AnzZaehler + 1
             Next i
+            Grafik.Dispose()
         End If
+        Pen.Dispose()
+        Brush.Dispose()
+        Schrift_1.Dispose()
+        Schrift_2.Dispose()
     End Sub
 
     Private Sub Zeichne_EinAus_Saeule_Kateg(ByVal Tabelle As DataTable, ByVal AktKateg As String)
@@ -982,7 +987,12 @@ Public Class frmGrafikKategorie
 
                 AnzZaehler = AnzZaehler + 1
             Next i
+            Grafik.Dispose()
         End If
+        Pen.Dispose()
+        Brush.Dispose()
+        Schrift_1.Dispose()
+        Schrift_2.Dispose()
     End Sub
 #End Region
 
@@ -996,6 +1006,14 @@ Public Class frmGrafikKategorie
         ' *** Einstellung der Ränder ***
         Breite = docPrintGrafikKateg.DefaultPageSettings.PaperSize.Width
         Hoehe = docPrintGrafikKateg.DefaultPageSettings.PaperSize.Height
+
+        ' *** Einstellen des Papierformats ***
+        If docPrintGrafikKateg.DefaultPageSettings.Landscape = True Then        ' Landscape = True
+            Dim temp As Integer
+            temp = Breite
+            Breite = Hoehe
+            Hoehe = temp
+        End If
 
         RandLinks = docPrintGrafikKateg.DefaultPageSettings.Margins.Left
         RandRechts = docPrintGrafikKateg.DefaultPageSettings.Margins.Right
@@ -1018,14 +1036,6 @@ Public Class frmGrafikKategorie
 
         ' *** Einstellen des Zeilenabstandes ***
         ZeilenAbstMittel = e.Graphics.MeasureString("X", DruckFontMittel).Height * 1.3      ' Mittlerer Zeilenabstand = Zeilenabstand * 30%
-
-        ' *** Einstellen des Papierformats ***
-        If docPrintGrafikKateg.DefaultPageSettings.Landscape = True Then        ' Landscape = True
-            Dim temp As Integer
-            temp = Breite
-            Breite = Hoehe
-            Hoehe = temp
-        End If
 
         ' *** Zeichnen und Rahmen und deren Inhalt ***
         e.Graphics.FillRectangle(Brush_Grau, Rahmen_Kopf)
