@@ -202,6 +202,8 @@ Public Class frmGrafikOptionen
 
         End If
 
+        frmFarben.Dispose()
+
     End Sub
 
     Private Sub cmdAusgFarbenJahr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAusgFarbenJahr.Click
@@ -240,6 +242,8 @@ Public Class frmGrafikOptionen
             End Select
 
         End If
+
+        frmFarben.Dispose()
 
     End Sub
 
@@ -311,6 +315,8 @@ Public Class frmGrafikOptionen
             End Select
 
         End If
+
+        frmFarben.Dispose()
 
     End Sub
 
