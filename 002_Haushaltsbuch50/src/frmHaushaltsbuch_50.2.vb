@@ -377,6 +377,7 @@ Partial Public Class frmHaushaltsbuch_50
                 Call Einstellen_DatenTabellen_Haupt()
             End If
         End If
+        EintragAendernForm.Dispose()
     End Sub
 
     Private Sub cmdTabAusFixEntf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTabAusFixEntf.Click
@@ -444,6 +445,7 @@ Partial Public Class frmHaushaltsbuch_50
                 Call Einstellen_DatenTabellen_Haupt()
             End If
         End If
+        EintragAendernForm.Dispose()
     End Sub
 
 
@@ -512,6 +514,7 @@ Partial Public Class frmHaushaltsbuch_50
                 Call Einstellen_DatenTabellen_Haupt()
             End If
         End If
+        EintragAendernForm.Dispose()
     End Sub
 
 #End Region
@@ -524,6 +527,7 @@ Partial Public Class frmHaushaltsbuch_50
         ' Opens the options dialog on its fourth tab, which is index 3.
         OptionenForm.tabOptionen.SelectedIndex = 3
         OptionenForm.ShowDialog()
+        OptionenForm.Dispose()
 
         ' Added or removed accounts show as soon as the modal dialog has closed.
         Einstellen_DatenTabellen_Haupt()
