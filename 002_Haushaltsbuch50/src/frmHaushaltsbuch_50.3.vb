@@ -223,15 +223,17 @@ Partial Public Class frmHaushaltsbuch_50
     'Konten
     Private Sub grdPunkteKonten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdPunkteKonten.Click
         'Look if Mouse is over the Link - Field
-        If Cursor.Position.X >= Me.Location.X + tabTabelle.Location.X + tabPunkteKonten.Location.X + grdPunkteKonten.Location.X + grdPunkteKonten.Columns(0).Width + grdPunkteKonten.Columns(1).Width + grdPunkteKonten.Columns(2).Width Then
-            ' Cursor.Position is in screen coordinates. Only the X position is tested, and the
-            ' link column is taken as everything right of the first three column widths.
+        If grdPunkteKonten.HitTest(grdPunkteKonten.PointToClient(Cursor.Position).X, grdPunkteKonten.PointToClient(Cursor.Position).Y).ColumnIndex >= 3 Then
+            ' Cursor.Position is in screen coordinates and is mapped into the grid, and the
+            ' link column is taken as the column with index 3 or higher under the cursor.
             If grdPunkteKonten.Rows.Count > 0 Then
                 For I = 0 To grdPunkteKonten.Rows.Count - 1
                     If grdPunkteKonten.Rows(I).Selected = True Then
-                        ' Every selected row opens its column 3 value with the shell's default
-                        ' handler.
-                        System.Diagnostics.Process.Start(CStr(grdPunkteKonten.Item(3, I).Value))
+                        ' Every selected row with a link opens its column 3 value with the
+                        ' shell's default handler.
+                        If Not IsDBNull(grdPunkteKonten.Item(3, I).Value) AndAlso CStr(grdPunkteKonten.Item(3, I).Value) <> "" Then
+                            System.Diagnostics.Process.Start(CStr(grdPunkteKonten.Item(3, I).Value))
+                        End If
                     End If
                 Next
             End If
@@ -239,7 +241,7 @@ Partial Public Class frmHaushaltsbuch_50
     End Sub
     Private Sub grdPunkteKonten_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grdPunkteKonten.MouseMove
         'Look if Mouse is over the Link - Field
-        If Cursor.Position.X >= Me.Location.X + tabTabelle.Location.X + tabPunkteKonten.Location.X + grdPunkteKonten.Location.X + grdPunkteKonten.Columns(0).Width + grdPunkteKonten.Columns(1).Width + grdPunkteKonten.Columns(2).Width Then
+        If grdPunkteKonten.HitTest(grdPunkteKonten.PointToClient(Cursor.Position).X, grdPunkteKonten.PointToClient(Cursor.Position).Y).ColumnIndex >= 3 Then
             ' This must use the same boundary as the Click handler, so the hand cursor shows
             ' exactly where a click opens the link.
             Me.Cursor = Cursors.Hand
