@@ -162,11 +162,10 @@ Partial Public Class frmHaushaltsbuch_50
             'neue Datensätze einsetzen
             If TabelleUebernahme.Rows.Count > 0 Then
                 For i As Integer = 0 To TabelleUebernahme.Rows.Count - 1
-                    ' The year is ignored, so the month difference can be negative. VB Mod keeps
-                    ' the dividend's sign, so November to February gives -9 Mod 3 = 0 and the
-                    ' entry is still copied. An interval of 0 throws a division error.
-                    fortlaufendeMonate = mdlDateiInOut.Datum.Month - CDate(TabelleUebernahme.Rows(i).Item(2)).Month
-                    If fortlaufendeMonate Mod TabelleUebernahme.Rows(i).Item(5) = 0 Then
+                    ' The month difference includes the years. Months before the start month are
+                    ' skipped. An interval of 0 throws a division error.
+                    fortlaufendeMonate = (mdlDateiInOut.Datum.Year - CDate(TabelleUebernahme.Rows(i).Item(2)).Year) * 12 + mdlDateiInOut.Datum.Month - CDate(TabelleUebernahme.Rows(i).Item(2)).Month
+                    If fortlaufendeMonate >= 0 AndAlso fortlaufendeMonate Mod TabelleUebernahme.Rows(i).Item(5) = 0 Then
                         Neu = Tabelle.NewRow
                         Neu.Item(0) = TabelleUebernahme.Rows(i).Item(0)
                         Neu.Item(1) = TabelleUebernahme.Rows(i).Item(1)
