@@ -368,6 +368,8 @@ Partial Public Class frmOptionen
             Show_Kateg()
             Show_UnterKat()
         End If
+
+        ChangeKateg.Dispose()
     End Sub
 #End Region
 
