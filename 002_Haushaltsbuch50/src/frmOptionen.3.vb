@@ -24,7 +24,7 @@ Partial Public Class frmOptionen
     Private Sub cmdKatEntf_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdKatEntf.Click
         Dim IndexUKat, IndexKateg_T, x, y As Integer
 
-        If lstKateg.SelectedIndex > -1 Then
+        If lstKateg.SelectedIndex > -1 And lstUntKat.SelectedIndex = -1 Then
             If rdbEin.Checked Then
                 ' A last entry among several only needs the array shortened by one; a sole entry
                 ' (upper bound 0) falls through to the next branch instead.
