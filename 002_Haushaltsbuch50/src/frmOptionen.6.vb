@@ -245,6 +245,7 @@ Partial Public Class frmOptionen
         Dim Gefunden As Boolean = False
 
         If IsNothing(KategTyp) = False Then
+            Get_Kateg_Von_UnterKateg = -1
             For i = 0 To UBound(KategTyp)
 
                 ' Only categories with at least three entries are checked; the last entry is not
@@ -252,11 +253,12 @@ Partial Public Class frmOptionen
                 ' are compared.
                 If UBound(KategTyp(i).UnterKateg) > 1 Then
                     For j = 0 To UBound(KategTyp(i).UnterKateg) - 1
-                        If KategTyp(i).UnterKateg(j) = Me.lstUntKat.Items(j) Then
+                        If j < Me.lstUntKat.Items.Count AndAlso KategTyp(i).UnterKateg(j) = Me.lstUntKat.Items(j) Then
                             Gefunden = True
                             Get_Kateg_Von_UnterKateg = i
                         Else
                             Gefunden = False
+                            Get_Kateg_Von_UnterKateg = -1
                             Exit For
                         End If
                     Next
