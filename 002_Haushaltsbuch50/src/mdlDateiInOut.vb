@@ -1300,7 +1300,7 @@ Module mdlDateiInOut
                 Writer.Write(TabellePunkteKonten.Rows(Index)("Name"))
                 Writer.Write(CStr(TabellePunkteKonten.Rows(Index)("Punkte")))
                 Writer.Write(CStr(TabellePunkteKonten.Rows(Index)("Datum")))
-                Writer.Write(CStr(TabellePunkteKonten.Rows(Index)("Link")))
+                Writer.Write(TabellePunkteKonten.Rows(Index)("Link").ToString)
             Next
         End If
         Writer.Close()
