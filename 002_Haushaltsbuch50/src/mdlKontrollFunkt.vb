@@ -92,9 +92,20 @@ Module mdlKontrollFunkt
             Feldinhalt = ""
             I_Feld = 0
             For I_Zeichen = 0 To Len(TextZeile) - 1
-                ' The last character always goes into the last field, even when it is ";".
+                ' A trailing ";" closes the current field and adds an empty last field.
                 If I_Zeichen = Len(TextZeile) - 1 Then
-                    Feldinhalt = Feldinhalt & TextZeile.Substring(I_Zeichen, 1)
+                    If TextZeile.Substring(I_Zeichen, 1) <> ";" Then
+                        Feldinhalt = Feldinhalt & TextZeile.Substring(I_Zeichen, 1)
+                    Else
+                        If I_Feld = 0 Then
+                            ReDim ZerlegteZeile(0)
+                        Else
+                            ReDim Preserve ZerlegteZeile(I_Feld)
+                        End If
+                        ZerlegteZeile(I_Feld) = Feldinhalt
+                        I_Feld = I_Feld + 1
+                        Feldinhalt = ""
+                    End If
                     If I_Feld = 0 Then
                         ReDim ZerlegteZeile(0)
                     Else
