@@ -677,6 +677,14 @@ Public Class frmEinkListe
         PageBreite = prtDocEinkListe.DefaultPageSettings.PaperSize.Width 'Seitengröße Breite in Vorbereitung
         PageHoehe = prtDocEinkListe.DefaultPageSettings.PaperSize.Height 'Seitengröße Höhe in Vorbereitung
 
+        'bei Papierausrichtung Querformat Breite und Höhe tauschen
+        If prtDocEinkListe.DefaultPageSettings.Landscape = True Then
+            Dim Tausch As Single                                        'Arbeitsspeicher
+            Tausch = PageBreite
+            PageBreite = PageHoehe
+            PageHoehe = Tausch
+        End If
+
         'Seitenränder ermitteln
 
         'einfachheitshalber, nur in einer Richtung
@@ -697,14 +705,6 @@ Public Class frmEinkListe
         RectEink.Y = RectCurr.Bottom + PageHoehe * 0.01
         RectEink.Width = RectCurr.Width
         RectEink.Height = PageHoehe - MargBottom - RectCurr.Bottom - PageHoehe * 0.01
-
-        'bei Papierausrichtung Querformat Breite und Höhe tauschen
-        If prtDocEinkListe.DefaultPageSettings.Landscape = True Then
-            Dim Tausch As Single                                        'Arbeitsspeicher
-            Tausch = PageBreite
-            PageBreite = PageHoehe
-            PageHoehe = Tausch
-        End If
 
         'Kopfdaten ausdrucken
         '------------------------------------------------------------------------------
