@@ -320,11 +320,11 @@ Partial Public Class frmHaushaltsbuch_50
         Dim Registrierung As String = StandardEinstellungen.Sprache
         ' The language chooses which registration page the system opens.
         If Registrierung = "Deutsch" Then
-            System.Diagnostics.Process.Start("http:\\www.talmera-software.de\php\registr_hb.html")
+            System.Diagnostics.Process.Start("http://www.talmera-software.de/php/registr_hb.html")
         ElseIf Registrierung = "English" Then
-            System.Diagnostics.Process.Start("http:\\www.talmera-software.de\php\registr_hb_eng.html")
+            System.Diagnostics.Process.Start("http://www.talmera-software.de/php/registr_hb_eng.html")
         Else
-            System.Diagnostics.Process.Start("http:\\www.talmera-software.de\php\registr_hb.html")
+            System.Diagnostics.Process.Start("http://www.talmera-software.de/php/registr_hb.html")
         End If
     End Sub
 

@@ -341,11 +341,11 @@ Partial Public Class frmHaushaltsbuch_50
             Case "Deutsch"
                 ' Only "English" opens the English page. Every other language value opens the
                 ' German one.
-                System.Diagnostics.Process.Start("http:\\www.vendor-software.example\php\registr_hb.html")
+                System.Diagnostics.Process.Start("http://www.vendor-software.example/php/registr_hb.html")
             Case "English"
-                System.Diagnostics.Process.Start("http:\\www.vendor-software.example\php\registr_hb_eng.html")
+                System.Diagnostics.Process.Start("http://www.vendor-software.example/php/registr_hb_eng.html")
             Case Else
-                System.Diagnostics.Process.Start("http:\\www.vendor-software.example\php\registr_hb.html")
+                System.Diagnostics.Process.Start("http://www.vendor-software.example/php/registr_hb.html")
         End Select
     End Sub
 
