@@ -59,6 +59,10 @@ Public Class ExportImportTests
         Importiere(f, Function(x) x.rdbEinnahmen)
         Assert.Equal(2, f.grdEin.Rows.Count)
         Assert.Equal(120.0F, CSng(TabelleEinnahmen.Compute("Sum(Betrag)", "")))
+
+        File.WriteAllLines(Csv, {"Kategorie;Waehrung;Betrag;", "Gehalt;EUR;5;"})
+        Importiere(f, Function(x) x.rdbEinnahmen)
+        Assert.Equal(125.0F, CSng(TabelleEinnahmen.Compute("Sum(Betrag)", "")))
     End Sub
 
     <Fact>

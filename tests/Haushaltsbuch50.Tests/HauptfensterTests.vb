@@ -157,6 +157,13 @@ Public Class HauptfensterTests
         Assert.Equal(0, TabelleEinnahmenUebernahme.Rows.Count)
         f.dtpDatum.Value = Today.AddMonths(3)
         Assert.Equal(0, f.grdEin.Rows.Count)
+
+        f.dtpDatum.Value = Today.AddMonths(5)
+        Eingabe(f, "Einnahmen", 0, 0, "80")
+        f.grdEin.Rows(0).Selected = True
+        f.mnuConMonatlich.PerformClick()
+        f.dtpDatum.Value = Today.AddMonths(4)
+        Assert.Equal(0, f.grdEin.Rows.Count)
     End Sub
 
     <Fact>
@@ -190,6 +197,22 @@ Public Class HauptfensterTests
         Assert.Equal(0, f.grdAusFix.Rows.Count)
         f.dtpDatum.Value = Today.AddMonths(3)
         Assert.Equal("750.00", f.lblTabAusFixSumme.Text)
+
+        BeimDialog(Sub(d)
+                       Dim v = DirectCast(d, frmEinAusFixVerw)
+                       v.tabVerwalten.SelectedIndex = 1
+                       v.grdAusFix.Rows(0).Selected = True
+                       BeimDialog(Sub(a)
+                                      Dim e = DirectCast(a, frmEinAusFixAend)
+                                      e.cmbIntervall.SelectedIndex = 4
+                                      e.nudMonate.DownButton() : e.nudMonate.DownButton()
+                                      e.cmdOK.PerformClick()
+                                  End Sub)
+                       v.cmdAusFixAendern.PerformClick()
+                       v.cmdSchliessen.PerformClick()
+                   End Sub)
+        f.mnuConBenutzer.PerformClick()
+        Assert.Equal(1, CInt(TabelleAusgabenFixUebernahme.Rows(0)(5)))
     End Sub
 
     <Fact>

@@ -59,6 +59,13 @@ Public Class OptionenTests
         Optionen(f, Sub(o)
                         o.rdbAusVar.PerformClick()
                         o.lstKateg.SelectedIndex = 1
+                        o.lstUntKat.SelectedIndex = 0
+                        Klick(o.lstUntKat)
+                        o.cmdAlpOrdnen.PerformClick()
+                        Assert.Equal("Markt,Bäcker,break", String.Join(",", TempKategAusVar(0).UnterKateg))
+                        o.cmdAlpOrdnen.PerformClick()
+
+                        o.lstKateg.SelectedIndex = 1
                         BeimDialog(Sub(d)
                                        Dim t = DirectCast(d, frmMiscTextAendern)
                                        t.txtInhalt.Text = "Bus"
