@@ -276,9 +276,7 @@ Partial Public Class frmGrafik
         ' With nothing positive to show, the chart would divide by zero. The page then ends with
         ' only the empty chart frame: no axis, legend or bars.
         If SaeulenMax <= 0 Then
-            UebersSaeulenPinselNormal1.Dispose()
-            UebersSaeulenPinselNormal2.Dispose()
-            UebersSaeulenPinselNormal3.Dispose()
+            GrafikObjekteFreigeben(UebersSaeulenPinselNormal1, UebersSaeulenPinselNormal2, UebersSaeulenPinselNormal3)
             Exit Sub
         End If
 
@@ -336,9 +334,7 @@ Partial Public Class frmGrafik
             xPosition += SaeulenBreite
         Next
 
-        UebersSaeulenPinselNormal1.Dispose()
-        UebersSaeulenPinselNormal2.Dispose()
-        UebersSaeulenPinselNormal3.Dispose()
+        GrafikObjekteFreigeben(UebersSaeulenPinselNormal1, UebersSaeulenPinselNormal2, UebersSaeulenPinselNormal3)
 
     End Sub
 

@@ -474,8 +474,7 @@ Partial Public Class frmGrafik
 				Loop
 			End If
 		End If
-		SollBrush.Dispose()
-		SollPen.Dispose()
+		GrafikObjekteFreigeben(SollBrush, SollPen)
 
 	End Sub
 

@@ -161,9 +161,7 @@ Partial Public Class frmGrafik
             End If
             Graph.DrawString(CStr(Taeller_Y), FontNumb, BrushSchwarz, WidthLeft - Graph.MeasureString(CStr(Taeller_Y), FontNumb).Width, Starth - Graph.MeasureString(CStr(Taeller_Y), FontNumb).Height / 2)
         Next
-        FontNumb.Dispose()
-        BrushSchwarz.Dispose()
-        PenSchwarz.Dispose()
+        GrafikObjekteFreigeben(FontNumb, BrushSchwarz, PenSchwarz)
     End Sub
 
     Private Sub Skaliere_Drucken_Diagramm_Y(ByRef Graph As System.Drawing.Graphics, ByVal Y_Max As Single, ByVal StepFakt As Integer)

@@ -252,13 +252,7 @@ Partial Public Class frmGrafik
         ' left empty after the refresh above.
         ' All three sums at zero would make Maximum zero and every bar height a division by zero.
         If (GrafSummeEin = -1 Or GrafSummeAusFix = -1 Or GrafSummeAusVar = -1) Or (GrafSummeEin = 0 And GrafSummeAusFix = 0 And GrafSummeAusVar = 0) Then        'Ende: Kontrolle Einnahmen/Ausgaben
-            PenLinie.Dispose()
-            FontText.Dispose()
-            BrushText.Dispose()
-            GrafEinBrush.Dispose()
-            GrafAusFixBrush.Dispose()
-            GrafAusVarBrush.Dispose()
-            GrafUeberBrush.Dispose()
+            GrafikObjekteFreigeben(PenLinie, FontText, BrushText, GrafEinBrush, GrafAusFixBrush, GrafAusVarBrush, GrafUeberBrush)
             Return
         End If
 
@@ -350,14 +344,7 @@ Partial Public Class frmGrafik
                                   83 - ((GrafSummeEin - (GrafSummeAusFix + GrafSummeAusVar)) / Maximum * 80))
             End If
         End If
-        Grafik.Dispose()
-        PenLinie.Dispose()
-        FontText.Dispose()
-        BrushText.Dispose()
-        GrafEinBrush.Dispose()
-        GrafAusFixBrush.Dispose()
-        GrafAusVarBrush.Dispose()
-        GrafUeberBrush.Dispose()
+        GrafikObjekteFreigeben(Grafik, PenLinie, FontText, BrushText, GrafEinBrush, GrafAusFixBrush, GrafAusVarBrush, GrafUeberBrush)
     End Sub
 
     '______________________________________________________________________________
@@ -508,12 +495,7 @@ Partial Public Class frmGrafik
 
         ' Without any positive converted value there is no scale. The box stays cleared.
         If Maximum <= 0 Then                                'Ende: Kontrolle Einnahmen/Ausgaben
-            PenLinie.Dispose()
-            FontText.Dispose()
-            BrushText.Dispose()
-            GrafEinBrush.Dispose()
-            GrafAusFixBrush.Dispose()
-            GrafAusVarBrush.Dispose()
+            GrafikObjekteFreigeben(PenLinie, FontText, BrushText, GrafEinBrush, GrafAusFixBrush, GrafAusVarBrush)
             Return
         End If
 
@@ -586,13 +568,7 @@ Partial Public Class frmGrafik
             End If
             MaximalBreite = MaximalBreite + (StandardBreite * 3)
         Next
-        Grafik.Dispose()
-        PenLinie.Dispose()
-        FontText.Dispose()
-        BrushText.Dispose()
-        GrafEinBrush.Dispose()
-        GrafAusFixBrush.Dispose()
-        GrafAusVarBrush.Dispose()
+        GrafikObjekteFreigeben(Grafik, PenLinie, FontText, BrushText, GrafEinBrush, GrafAusFixBrush, GrafAusVarBrush)
 
     End Sub
 

@@ -480,12 +480,7 @@ Partial Public Class frmGrafik
         End If
 
         Finally
-            g.Dispose()
-            AchsenFont.Dispose()
-            AchsenFarbe.Dispose()
-            TempBrush.Dispose()
-            TempPen.Dispose()
-            AchsenPen.Dispose()
+            GrafikObjekteFreigeben(g, AchsenFont, AchsenFarbe, TempBrush, TempPen, AchsenPen)
         End Try
 
     End Sub

@@ -110,10 +110,7 @@ Partial Public Class frmGrafik
             Next
             GraphicsObj.Dispose()
         End If
-        Pen.Dispose()
-        Bursh.Dispose()
-        Font.Dispose()
-        Bursch.Dispose()
+        GrafikObjekteFreigeben(Pen, Bursh, Font, Bursch)
     End Sub
     Private Sub Zeichne_Einnahmen_Saeule(ByVal TabelleEin As DataTable)
         Dim GraphicsObj As Graphics
@@ -220,10 +217,7 @@ Partial Public Class frmGrafik
             Next
             GraphicsObj.Dispose()
         End If
-        Pen.Dispose()
-        Bursh.Dispose()
-        Font.Dispose()
-        Bursch.Dispose()
+        GrafikObjekteFreigeben(Pen, Bursh, Font, Bursch)
     End Sub
 #End Region
 

@@ -237,10 +237,7 @@ Partial Public Class frmGrafik
         ' would be 0, and the positive case would divide 0 by 0 and get NaN bar sizes. Past this
         ' point, whenever GrafMinWert ≥ 0 at least one sum is positive, so GrafMaxWert > 0.
         If (GrafSummeEin = 0) And (GrafSummeAusFix = 0) And (GrafSummeAusVar = 0) Then     'Keine statistischen Daten
-            GrafSaeuBrush_1.Dispose()
-            GrafSaeuBrush_2.Dispose()
-            GrafSaeuBrush_3.Dispose()
-            GrafSaeuBrush_4.Dispose()
+            GrafikObjekteFreigeben(GrafSaeuBrush_1, GrafSaeuBrush_2, GrafSaeuBrush_3, GrafSaeuBrush_4)
             Exit Sub
         End If
 
@@ -405,9 +402,6 @@ Partial Public Class frmGrafik
                 Graph.DrawString(Format(GrafSummeEin - (GrafSummeAusFix + GrafSummeAusVar), "0.00") + " " + StandardEinstellungen.StWaehrung.Name, DruckFontMittel, Brush_Schwarz, Screen_x, Screen_y)
             End If
         End If
-        GrafSaeuBrush_1.Dispose()
-        GrafSaeuBrush_2.Dispose()
-        GrafSaeuBrush_3.Dispose()
-        GrafSaeuBrush_4.Dispose()
+        GrafikObjekteFreigeben(GrafSaeuBrush_1, GrafSaeuBrush_2, GrafSaeuBrush_3, GrafSaeuBrush_4)
     End Sub
 End Class
