@@ -91,40 +91,20 @@ Module mdlKontrollFunkt
         If Len(TextZeile) > 0 Then
             Feldinhalt = ""
             I_Feld = 0
-            For I_Zeichen = 0 To Len(TextZeile) - 1
-                ' A trailing ";" closes the current field and adds an empty last field.
-                If I_Zeichen = Len(TextZeile) - 1 Then
-                    If TextZeile.Substring(I_Zeichen, 1) <> ";" Then
-                        Feldinhalt = Feldinhalt & TextZeile.Substring(I_Zeichen, 1)
-                    Else
-                        If I_Feld = 0 Then
-                            ReDim ZerlegteZeile(0)
-                        Else
-                            ReDim Preserve ZerlegteZeile(I_Feld)
-                        End If
-                        ZerlegteZeile(I_Feld) = Feldinhalt
-                        I_Feld = I_Feld + 1
-                        Feldinhalt = ""
-                    End If
+            ' The end of the line closes the last field as a ";" does, so a trailing ";" adds an
+            ' empty last field.
+            For I_Zeichen = 0 To Len(TextZeile)
+                If I_Zeichen < Len(TextZeile) AndAlso TextZeile.Substring(I_Zeichen, 1) <> ";" Then
+                    Feldinhalt = Feldinhalt & TextZeile.Substring(I_Zeichen, 1)
+                Else
                     If I_Feld = 0 Then
                         ReDim ZerlegteZeile(0)
                     Else
                         ReDim Preserve ZerlegteZeile(I_Feld)
                     End If
                     ZerlegteZeile(I_Feld) = Feldinhalt
-                Else
-                    If TextZeile.Substring(I_Zeichen, 1) <> ";" Then
-                        Feldinhalt = Feldinhalt & TextZeile.Substring(I_Zeichen, 1)
-                    Else
-                        If I_Feld = 0 Then
-                            ReDim ZerlegteZeile(0)
-                        Else
-                            ReDim Preserve ZerlegteZeile(I_Feld)
-                        End If
-                        ZerlegteZeile(I_Feld) = Feldinhalt
-                        I_Feld = I_Feld + 1
-                        Feldinhalt = ""
-                    End If
+                    I_Feld = I_Feld + 1
+                    Feldinhalt = ""
                 End If
             Next I_Zeichen
             ' Fields are trimmed only when there are at least two, so a single-field line keeps
