@@ -166,6 +166,25 @@ Public Class HauptfensterTests
         Assert.Equal(0, f.grdEin.Rows.Count)
     End Sub
 
+    ''' <summary>
+    ''' Kontextmenü > Benutzerdefiniert: ändert die erste fixe Übernahme wie im Dialog Ändern, dann OK.
+    ''' </summary>
+    Private Sub AendereFixeUebernahme(ByVal f As frmHaushaltsbuch_50, ByVal Aendern As Action(Of frmEinAusFixAend))
+        BeimDialog(Sub(d)
+                       Dim v = DirectCast(d, frmEinAusFixVerw)
+                       v.tabVerwalten.SelectedIndex = 1
+                       v.grdAusFix.Rows(0).Selected = True
+                       BeimDialog(Sub(a)
+                                      Dim e = DirectCast(a, frmEinAusFixAend)
+                                      Aendern(e)
+                                      e.cmdOK.PerformClick()
+                                  End Sub)
+                       v.cmdAusFixAendern.PerformClick()
+                       v.cmdSchliessen.PerformClick()
+                   End Sub)
+        f.mnuConBenutzer.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub Uebernahme_verwalten_aendert_Betrag_und_Intervall()
         NeuerOrdner()
@@ -175,20 +194,10 @@ Public Class HauptfensterTests
         f.grdAusFix.Rows(0).Selected = True
         f.mnuConMonatlich.PerformClick()
 
-        BeimDialog(Sub(d)
-                       Dim v = DirectCast(d, frmEinAusFixVerw)
-                       v.tabVerwalten.SelectedIndex = 1
-                       v.grdAusFix.Rows(0).Selected = True
-                       BeimDialog(Sub(a)
-                                      Dim e = DirectCast(a, frmEinAusFixAend)
-                                      e.txtBetrag.Text = "750"
-                                      e.cmbIntervall.SelectedIndex = 1
-                                      e.cmdOK.PerformClick()
-                                  End Sub)
-                       v.cmdAusFixAendern.PerformClick()
-                       v.cmdSchliessen.PerformClick()
-                   End Sub)
-        f.mnuConBenutzer.PerformClick()
+        AendereFixeUebernahme(f, Sub(e)
+                                     e.txtBetrag.Text = "750"
+                                     e.cmbIntervall.SelectedIndex = 1
+                                 End Sub)
 
         Assert.Equal(750.0F, CSng(TabelleAusgabenFixUebernahme.Rows(0)(3)))
         Assert.Equal(3, CInt(TabelleAusgabenFixUebernahme.Rows(0)(5)))
@@ -198,20 +207,10 @@ Public Class HauptfensterTests
         f.dtpDatum.Value = Today.AddMonths(3)
         Assert.Equal("750.00", f.lblTabAusFixSumme.Text)
 
-        BeimDialog(Sub(d)
-                       Dim v = DirectCast(d, frmEinAusFixVerw)
-                       v.tabVerwalten.SelectedIndex = 1
-                       v.grdAusFix.Rows(0).Selected = True
-                       BeimDialog(Sub(a)
-                                      Dim e = DirectCast(a, frmEinAusFixAend)
-                                      e.cmbIntervall.SelectedIndex = 4
-                                      e.nudMonate.DownButton() : e.nudMonate.DownButton()
-                                      e.cmdOK.PerformClick()
-                                  End Sub)
-                       v.cmdAusFixAendern.PerformClick()
-                       v.cmdSchliessen.PerformClick()
-                   End Sub)
-        f.mnuConBenutzer.PerformClick()
+        AendereFixeUebernahme(f, Sub(e)
+                                     e.cmbIntervall.SelectedIndex = 4
+                                     e.nudMonate.DownButton() : e.nudMonate.DownButton()
+                                 End Sub)
         Assert.Equal(1, CInt(TabelleAusgabenFixUebernahme.Rows(0)(5)))
     End Sub
 
