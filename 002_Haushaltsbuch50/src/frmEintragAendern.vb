@@ -252,26 +252,26 @@ Public Class frmEintragAendern
         ' matches and the month differs. For example, 2023-12-15 to 2024-12-01 moves; 2024-03-02
         ' to 2024-03-28 is updated in place.
         If dtpAendDatum.Value.Year <> CDate(Tabelle.Rows.Item(Index).Item(2)).Year Or dtpAendDatum.Value.Year = CDate(Tabelle.Rows.Item(Index).Item(2)).Year And dtpAendDatum.Value.Month <> CDate(Tabelle.Rows.Item(Index).Item(2)).Month Then
-            ' Changing the month removes the old row and passes a fresh row built from the form's
-            ' values to EinAus_WertSpeichern, which files it under the new month.
-            TabellenZeile = Tabelle.Rows.Item(Index)
-            Tabelle.Rows.Remove(TabellenZeile)
+            ' Changing the month passes a fresh row built from the form's values to
+            ' EinAus_WertSpeichern, which files it under the new month, and removes the old row.
             ' NewRow uses this table's schema, so columns 0 to 4 keep their order: category,
             ' subcategory, date, amount, currency.
             TabellenZeile = Tabelle.NewRow
             TabellenZeile.Item(0) = cmbAendKat.Text
             TabellenZeile.Item(1) = cmbAendUntKat.Text
             TabellenZeile.Item(2) = dtpAendDatum.Value
-            ' The amount is stored as two-decimal text; a non-numeric entry makes CSng fail.
+            ' The amount is stored as two-decimal text; a non-numeric entry makes CSng fail
+            ' before the old row is removed, so the entry is kept.
             TabellenZeile.Item(3) = Format(CSng(txtAendBetrag.Text), "0.00")
             TabellenZeile.Item(4) = lblAendWaehr.Text
+            Tabelle.Rows.Remove(Tabelle.Rows.Item(Index))
             Call EinAus_WertSpeichern(AktuelleTabelle, TabellenZeile)
             TabellenZeile.Delete()
         Else
+            Tabelle.Rows.Item(Index).Item(3) = Format(CSng(txtAendBetrag.Text), "0.00")
             Tabelle.Rows.Item(Index).Item(0) = cmbAendKat.Text
             Tabelle.Rows.Item(Index).Item(1) = cmbAendUntKat.Text
             Tabelle.Rows.Item(Index).Item(2) = dtpAendDatum.Value
-            Tabelle.Rows.Item(Index).Item(3) = Format(CSng(txtAendBetrag.Text), "0.00")
         End If
     End Sub
 End Class

@@ -77,6 +77,22 @@ Public Class HauptfensterTests
         Assert.Equal("12.25", f.lblTabAusVarSumme.Text)
 
         Dim Naechster = Today.AddMonths(1)
+        ' Ohne gültigen Betrag bleibt der Eintrag unverändert, ob er den Monat wechselt oder nicht.
+        For Each Datum In {Naechster, Today}
+            f.grdAusVar.ClearSelection()
+            f.grdAusVar.Rows(1).Selected = True
+            BeimDialog(Sub(d)
+                           Dim a = DirectCast(d, frmEintragAendern)
+                           a.dtpAendDatum.Value = Datum
+                           a.cmbAendUntKat.Text = "Neu"
+                           a.txtAendBetrag.Text = ""
+                           Assert.ThrowsAny(Of InvalidCastException)(Sub() a.cmdAendOK.PerformClick())
+                           d.Close()
+                       End Sub)
+            f.cmdTabAusVarAend.PerformClick()
+            Assert.Equal(2, TabelleAusgabenVar.Rows.Count)
+            Assert.Empty(TabelleAusgabenVar.Select("Unterkategorie = 'Neu'"))
+        Next
         f.grdAusVar.ClearSelection()
         f.grdAusVar.Rows(1).Selected = True
         BeimDialog(Sub(d)
